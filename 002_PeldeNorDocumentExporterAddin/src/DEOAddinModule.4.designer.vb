@@ -1,0 +1,6 @@
+Imports AddinExpress.MSO
+
+Partial Public Class DEOAddinModule
+    Inherits AddinExpress.MSO.ADXAddinModule
+
+End Class
