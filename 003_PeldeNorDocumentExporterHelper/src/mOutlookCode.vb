@@ -9,7 +9,7 @@ Imports System.Drawing
 ''' This module holds one shared Outlook session in oua and ounCurrNameSpace. Most members expect
 ''' subGetOutlook or subGetRootCurrent to have set them first.
 ''' </summary>
-Module mOutlookCode
+Public Module mOutlookCode
     'https://msdn.microsoft.com/en-us/library/cc982003(en-us,EXCHG.80).aspx
 
     'OOM http://msdn2.microsoft.com/en-us/library/ms268971.aspx

@@ -25,7 +25,9 @@ Public Function SplitMultiTIFF(pstrInputFilePath As String, pstrOutputPath As St
 
     ' ** NEED TO COMMENT OUT THIS LINE FOR
     ' ** FILES INCLUDING PDFS
-30: objTIFFImage = New Bitmap(pstrInputFilePath)
+    ' The file is opened as a stream, which also takes "\" separators where System.Drawing's own
+    ' file access does not (Mono's libgdiplus).
+30: objTIFFImage = New Bitmap(New FileStream(pstrInputFilePath, FileMode.Open, FileAccess.Read))
 
     ' ******************************************
     ' ** RETRIEVE THE NUMBER OF FRAMES FROM
@@ -77,7 +79,9 @@ Public Function SplitMultiTIFF(pstrInputFilePath As String, pstrOutputPath As St
 
 200:        objTIFFImage.SelectActiveFrame(objFrameDimension, intPage)
 
-210:        objTIFFImage.Save(pstrOutputPath & "\" & intPage & ".TIF", imageEncoder, Nothing)
+210:        Using objFrameFile As New FileStream(pstrOutputPath & "\" & intPage & ".TIF", FileMode.Create)
+                objTIFFImage.Save(objFrameFile, imageEncoder, Nothing)
+            End Using
 
         Next
 
@@ -113,7 +117,7 @@ End Function
 Public Function IsTIFFMultiPage(pstrInputFilePath As String) As Boolean
 10: On Error GoTo L0
 
-20: Dim objTIFFImage As Bitmap = New Bitmap(pstrInputFilePath)
+20: Dim objTIFFImage As Bitmap = New Bitmap(New FileStream(pstrInputFilePath, FileMode.Open, FileAccess.Read))
 
     '** RETRIEVE THE NUMBER OF FRAMES FROM
     '** THE TIFF

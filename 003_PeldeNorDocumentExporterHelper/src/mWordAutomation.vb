@@ -1697,4 +1697,135 @@ PROC_ERR:
 
     End Function
 
+    ''' <summary>
+    ''' Converts strSource (the saved HTML of a mail, an RTF or text file, or any attachment Word can
+    ''' open) into strOutputFileWithoutExtension plus the extension GetExtensionFromFormatIndex gives
+    ''' for wdSaveFormat, and returns that path. "" is returned when nothing was written: an unknown
+    ''' format, a missing source, no Word, a source Word cannot open, or a failed save. The paper
+    ''' size and orientation from the settings are applied first. PDF (17) and XPS (18) are written
+    ''' by ExportAsFixedFormat with the settings' optimisation, falling back to SaveAs; every other
+    ''' format by SaveAs, after linked pictures are stored in the document. An existing output file
+    ''' is replaced, and the source is never changed. Word stays in objWordApplication for the next
+    ''' call unless blnShutdownWord is True.
+    ''' </summary>
+    Public Function fncConvertRTF2WordDocuments(ByVal strSource As String, ByVal strOutputFileWithoutExtension As String, _
+        ByVal wdSaveFormat As Integer, Optional ByVal blnShutdownWord As Boolean = False) As String
+
+        Const wdAlertsNone As Integer = 0
+        Const wdDoNotSaveChanges As Integer = 0
+        Const wdExportOptimizeForPrint As Integer = 0
+        Const wdExportOptimizeForOnScreen As Integer = 1
+
+        Dim strExtension As String
+        Dim strOutputFile As String = ""
+        Dim objWordDoc As Object = Nothing
+        Dim intPaperSize As Integer = wdPaperLetter
+        Dim intOrientation As Integer = wdOrientPortrait
+        Dim intOptimizeFor As Integer = wdExportOptimizeForPrint
+
+10:     fncConvertRTF2WordDocuments = ""
+20:     strExtension = GetExtensionFromFormatIndex(wdSaveFormat)
+30:     If strExtension = "" Or strOutputFileWithoutExtension = "" Then Exit Function
+40:     If My.Computer.FileSystem.FileExists(strSource) = False Then Exit Function
+
+        ' A kept instance that no longer answers is dropped and a new one is made.
+50:     If objWordApplication IsNot Nothing Then
+60:         On Error Resume Next
+70:         objWordApplication.Visible = False
+80:         If Err.Number <> 0 Then
+90:             objWordApplication = Nothing
+100:            Err.Clear()
+            End If
+        End If
+
+110:    On Error Resume Next
+120:    If objWordApplication Is Nothing Then
+130:        objWordApplication = GetWordObject()
+        End If
+140:    If objWordApplication Is Nothing Then
+150:        Err.Clear()
+160:        Exit Function
+        End If
+        ' No dialog may stop a conversion that nobody watches.
+170:    objWordApplication.DisplayAlerts = wdAlertsNone
+180:    Err.Clear()
+
+190:    On Error GoTo lblErrorHandler
+        ' Without settings the page stays Letter portrait and the PDF is made for print quality.
+200:    If objGlobalSettings IsNot Nothing Then
+210:        intPaperSize = objGlobalSettings.intPaperSize
+220:        If objGlobalSettings.intPaperOrientation = enPaperOrientation.LANDSCAPE Then
+230:            intOrientation = wdOrientLandscape
+            End If
+240:        If objGlobalSettings.intPDFOptimizedFor <> enPDFOptimizedFor.QUALITY Then
+250:            intOptimizeFor = wdExportOptimizeForOnScreen
+            End If
+        End If
+260:    strOutputFile = fncClearEndSlash(strOutputFileWithoutExtension) & strExtension
+
+        ' Opened read-only, without conversion prompts and outside the recent files list.
+270:    On Error Resume Next
+280:    objWordDoc = objWordApplication.Documents.Open(strSource, False, True, False)
+290:    If objWordDoc Is Nothing Then
+300:        Err.Clear()
+310:        GoTo lblContinue
+        End If
+320:    Err.Clear()
+
+        ' A paper size or orientation that Word refuses leaves its default in place.
+330:    objWordDoc.PageSetup.PaperSize = intPaperSize
+340:    objWordDoc.PageSetup.Orientation = intOrientation
+350:    Err.Clear()
+
+        ' An older file of the same name must not pass for this conversion's output.
+360:    If My.Computer.FileSystem.FileExists(strOutputFile) Then
+370:        My.Computer.FileSystem.DeleteFile(strOutputFile)
+        End If
+380:    Err.Clear()
+
+390:    If wdSaveFormat = typExportToFile.wdFormatPDF Or wdSaveFormat = typExportToFile.wdFormatXPS Then
+            ' The export formats for PDF and XPS carry the same numbers as the save formats.
+400:        objWordDoc.ExportAsFixedFormat(strOutputFile, wdSaveFormat, False, intOptimizeFor)
+410:        If Err.Number <> 0 Then
+420:            Err.Clear()
+430:            objWordDoc.SaveAs(strOutputFile, wdSaveFormat)
+            End If
+        Else
+            ' Linked pictures are stored in the document first, so the saved file does not depend
+            ' on the temporary image folder of the source.
+440:        EmbedImages(objWordDoc)
+450:        Err.Clear()
+460:        objWordDoc.SaveAs(strOutputFile, wdSaveFormat)
+        End If
+
+        ' A failed save is reported only when Word gave a reason; the caller gets "" either way.
+470:    If My.Computer.FileSystem.FileExists(strOutputFile) = False And Err.Number <> 0 Then
+480:        mErrorHandling.subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "MSOffice.fncConvertRTF2WordDocuments")
+        End If
+490:    Err.Clear()
+
+' Reached by normal flow, by a source that did not open and by Resume from the error handler.
+lblContinue:
+        On Error Resume Next
+500:    If objWordDoc IsNot Nothing Then
+510:        objWordDoc.Close(wdDoNotSaveChanges)
+520:        objWordDoc = Nothing
+        End If
+530:    If blnShutdownWord = True Then
+540:        ShutdownWord()
+        End If
+550:    Err.Clear()
+        ' Only a file that exists now is handed back.
+560:    If strOutputFile <> "" And My.Computer.FileSystem.FileExists(strOutputFile) Then
+570:        fncConvertRTF2WordDocuments = strOutputFile
+        End If
+580:    Exit Function
+
+' Reports the error, then resumes at lblContinue so the document is closed.
+lblErrorHandler:
+590:    mErrorHandling.subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "MSOffice.fncConvertRTF2WordDocuments")
+600:    Err.Clear()
+610:    Resume lblContinue
+    End Function
+
 End Module
