@@ -1,4 +1,3 @@
-Imports System.IO.Pipes
 Imports PeldeNor.DocumentExporterHelper
 
 ''' <summary>
@@ -32,25 +31,6 @@ Public Class HelperTests
         For intFrame As Integer = 0 To 2
             Assert.True(File.Exists(Path.Combine(strOut, intFrame & ".TIF")))
         Next
-    End Sub
-
-    <Fact>
-    Public Sub SendMessage_ReachesTheAddinPipe()
-        Using objServer As New NamedPipeServerStream("PeldeNor.EPO", PipeDirection.In, 1, PipeTransmissionMode.Byte, PipeOptions.Asynchronous)
-            Dim objWait = objServer.WaitForConnectionAsync()
-            mInterProcess.subSendMessage("DOC_GENERATED|PDF|C:\out\a.pdf")
-            Assert.True(objWait.Wait(5000))
-            Using objReader As New StreamReader(objServer)
-                Assert.Equal("DOC_GENERATED|PDF|C:\out\a.pdf|", objReader.ReadLine())
-            End Using
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub SendMessage_WithoutListener_IsDropped()
-        Dim dteStart As Date = Now
-        mInterProcess.subSendMessage("DOC_GENERATED|PDF|nobody")
-        Assert.True((Now - dteStart).TotalSeconds < 10)
     End Sub
 
     <Fact>

@@ -3,8 +3,12 @@
 ''' </summary>
 Public Module TestFiles
 
+    ''' <summary>
+    ''' A new folder beside the tests, not in the temp folder: the add-in shows no popup for files
+    ''' written to the temp folder.
+    ''' </summary>
     Public Function NewFolder() As String
-        Dim strFolder As String = Path.Combine(Path.GetTempPath(), "deo-tests", Guid.NewGuid().ToString("N"))
+        Dim strFolder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "work", Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strFolder)
         Return strFolder
     End Function

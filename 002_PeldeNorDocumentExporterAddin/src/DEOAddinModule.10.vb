@@ -205,6 +205,11 @@ Partial Public Class DEOAddinModule
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' The ribbon options that OnRibbonBeforeCreate reads from the settings for SetExplorerRibbonPlacement.
+    ''' </summary>
+    Private InspectorRibbonPlacement, ExplorerRibbonPlacement, intUseDedicatedRibbonTabExplorer, intUseDedicatedRibbonTabInspector, intDisableRibbonAppointment, intDisableRibbonTask As Integer
+
     'The following subroutine is used in order to set the licensing level of the buttons which have the same macro for both explorer and inspector. If the visibility is determined through the xml in this case, the non-visible items will also be removed from the Quick Access bar.
     Private Sub AddinModule_OnRibbonBeforeCreate(ByVal sender As Object, ByVal ribbonId As String) Handles Me.OnRibbonBeforeCreate
         'This portion of code parses the relevant xml tags depending on where the user wants the ribbon and does not allow ribbon visibility through the XML to be executed

@@ -26,7 +26,7 @@ Partial Public Class DEOAddinModule
 
 
 #Region "Define controls for Explorer, Inspector, and their children"
-    Private Sub SetExplorerButtonsLicenseVisibility()
+    Friend Sub SetExplorerButtonsLicenseVisibility()
 
 10:     On Error GoTo ErrorHandler
 

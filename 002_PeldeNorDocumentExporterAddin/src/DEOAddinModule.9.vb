@@ -352,4 +352,122 @@ push_error:
 push_error:
 1090:   subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "Toolbar.Explorer.ExportToFile_ShowRelevantButtons")
     End Sub
+    ''' <summary>
+    ''' Forward counterpart of ExportToFile_ShowRelevantButtons, over the buttons that
+    ''' ForwardAsAttachment_HideAll hides: per-item buttons always show, every MergeAll button follows
+    ''' blnMultipleMode. There is no HTML entry among the forward buttons.
+    ''' </summary>
+    Private Sub ForwardAsAttachment_ShowRelevantButtons(ByVal blnMultipleMode As Boolean)
+20:     On Error GoTo push_error
+
+30:     cmdForwardRibbonPDF_multiMenu.Caption = " Adobe Portable (*.pdf)"
+40:     cmdForwardRibbonPDF_Individual.Caption = LANG_OUTPUT_INDIVIDUAL_PDF
+50:     cmdForwardRibbonPDF_MergedAttachments.Caption = LANG_MERGE_ALL_ATTACHMENTS_TO_SINGLE_PDF
+60:     cmdForwardRibbonPDF_MergedEmailAttachments.Caption = LANG_MERGE_ALL_EMAIL_PDF
+70:     cmdForwardRibbonXPS_multi.Caption = " XPS (*.xps)"
+80:     cmdForwardRibbonDOCX_multi.Caption = " Word 2007-2016 (*.docx)"
+90:     cmdForwardRibbonDOC_multi.Caption = " Word 93-2003 (*.doc)"
+100:    cmdForwardRibbonMHT_multi.Caption = " Web-archive (*.mht)"
+110:    cmdForwardRibbonRTF_multi.Caption = " Rich Text (*.rtf)"
+120:    cmdForwardRibbonODT_multi.Caption = " OpenDocument (*.odt)"
+
+130:    cmdForwardRibbonPDF_multiMenu.Visible = True
+140:    cmdForwardRibbonXPS_multi.Visible = True
+150:    cmdForwardRibbonDOCX_multi.Visible = True
+160:    cmdForwardRibbonDOC_multi.Visible = True
+170:    cmdForwardRibbonMHT_multi.Visible = True
+180:    cmdForwardRibbonRTF_multi.Visible = True
+190:    cmdForwardRibbonODT_multi.Visible = True
+200:    cmdForwardRibbonMergeAllPDF.Visible = blnMultipleMode
+210:    cmdForwardRibbonMergeAllXPS.Visible = blnMultipleMode
+220:    cmdForwardRibbonMergeAllDOCX.Visible = blnMultipleMode
+230:    cmdForwardRibbonMergeAllDoc.Visible = blnMultipleMode
+240:    cmdForwardRibbonMergeAllMHT.Visible = blnMultipleMode
+250:    cmdForwardRibbonMergeAllRTF.Visible = blnMultipleMode
+260:    cmdForwardRibbonMergeAllODT.Visible = blnMultipleMode
+
+270:    cmdForwardRibbonPDF_multiMenu_T.Caption = " Adobe Portable (*.pdf)"
+280:    cmdForwardRibbonPDF_Individual_T.Caption = LANG_OUTPUT_INDIVIDUAL_PDF
+290:    cmdForwardRibbonPDF_MergedAttachments_T.Caption = LANG_MERGE_ALL_ATTACHMENTS_TO_SINGLE_PDF
+300:    cmdForwardRibbonPDF_MergedEmailAttachments_T.Caption = LANG_MERGE_ALL_EMAIL_PDF
+310:    cmdForwardRibbonXPS_multi_T.Caption = " XPS (*.xps)"
+320:    cmdForwardRibbonDOCX_multi_T.Caption = " Word 2007-2016 (*.docx)"
+330:    cmdForwardRibbonDOC_multi_T.Caption = " Word 93-2003 (*.doc)"
+340:    cmdForwardRibbonMHT_multi_T.Caption = " Web-archive (*.mht)"
+350:    cmdForwardRibbonRTF_multi_T.Caption = " Rich Text (*.rtf)"
+360:    cmdForwardRibbonODT_multi_T.Caption = " OpenDocument (*.odt)"
+
+370:    cmdForwardRibbonPDF_multiMenu_T.Visible = True
+380:    cmdForwardRibbonXPS_multi_T.Visible = True
+390:    cmdForwardRibbonDOCX_multi_T.Visible = True
+400:    cmdForwardRibbonDOC_multi_T.Visible = True
+410:    cmdForwardRibbonMHT_multi_T.Visible = True
+420:    cmdForwardRibbonRTF_multi_T.Visible = True
+430:    cmdForwardRibbonODT_multi_T.Visible = True
+440:    cmdForwardRibbonMergeAllPDF_T.Visible = blnMultipleMode
+450:    cmdForwardRibbonMergeAllXPS_T.Visible = blnMultipleMode
+460:    cmdForwardRibbonMergeAllDOCX_T.Visible = blnMultipleMode
+470:    cmdForwardRibbonMergeAllDoc_T.Visible = blnMultipleMode
+480:    cmdForwardRibbonMergeAllMHT_T.Visible = blnMultipleMode
+490:    cmdForwardRibbonMergeAllRTF_T.Visible = blnMultipleMode
+500:    cmdForwardRibbonMergeAllODT_T.Visible = blnMultipleMode
+
+510:    cmdForwardRibbonPDF_multiMenu_A.Caption = " Adobe Portable (*.pdf)"
+520:    cmdForwardRibbonPDF_Individual_A.Caption = LANG_OUTPUT_INDIVIDUAL_PDF
+530:    cmdForwardRibbonPDF_MergedAttachments_A.Caption = LANG_MERGE_ALL_ATTACHMENTS_TO_SINGLE_PDF
+540:    cmdForwardRibbonPDF_MergedEmailAttachments_A.Caption = LANG_MERGE_ALL_EMAIL_PDF
+550:    cmdForwardRibbonXPS_multi_A.Caption = " XPS (*.xps)"
+560:    cmdForwardRibbonDOCX_multi_A.Caption = " Word 2007-2016 (*.docx)"
+570:    cmdForwardRibbonDOC_multi_A.Caption = " Word 93-2003 (*.doc)"
+580:    cmdForwardRibbonMHT_multi_A.Caption = " Web-archive (*.mht)"
+590:    cmdForwardRibbonRTF_multi_A.Caption = " Rich Text (*.rtf)"
+600:    cmdForwardRibbonODT_multi_A.Caption = " OpenDocument (*.odt)"
+
+610:    cmdForwardRibbonPDF_multiMenu_A.Visible = True
+620:    cmdForwardRibbonXPS_multi_A.Visible = True
+630:    cmdForwardRibbonDOCX_multi_A.Visible = True
+640:    cmdForwardRibbonDOC_multi_A.Visible = True
+650:    cmdForwardRibbonMHT_multi_A.Visible = True
+660:    cmdForwardRibbonRTF_multi_A.Visible = True
+670:    cmdForwardRibbonODT_multi_A.Visible = True
+680:    cmdForwardRibbonMergeAllPDF_A.Visible = blnMultipleMode
+690:    cmdForwardRibbonMergeAllXPS_A.Visible = blnMultipleMode
+700:    cmdForwardRibbonMergeAllDOCX_A.Visible = blnMultipleMode
+710:    cmdForwardRibbonMergeAllDoc_A.Visible = blnMultipleMode
+720:    cmdForwardRibbonMergeAllMHT_A.Visible = blnMultipleMode
+730:    cmdForwardRibbonMergeAllRTF_A.Visible = blnMultipleMode
+740:    cmdForwardRibbonMergeAllODT_A.Visible = blnMultipleMode
+
+750:    cmdForwardRibbonPDFAC.Caption = " Adobe Portable (*.pdf)"
+760:    cmdForwardRibbonPDFAC_Individual.Caption = LANG_OUTPUT_INDIVIDUAL_PDF
+770:    cmdForwardRibbonPDFAC_MergedAttachments.Caption = LANG_MERGE_ALL_ATTACHMENTS_TO_SINGLE_PDF
+780:    cmdForwardRibbonPDFAC_MergedEmailAttachments.Caption = LANG_MERGE_ALL_EMAIL_PDF
+
+790:    cmdForwardDOC.Caption = " Word 93-2003 (*.doc)"
+800:    cmdForwardMHT.Caption = " Web-archive (*.mht)"
+810:    cmdForwardPDF.Caption = " Adobe Portable (*.pdf)"
+820:    cmdForwardXPS.Caption = " XPS (*.xps)"
+830:    cmdForwardRTF.Caption = " Rich Text (*.rtf)"
+840:    cmdForwardDOCX.Caption = " Word 2007-2016 (*.docx)"
+850:    cmdForwardODT.Caption = " OpenDocument (*.odt)"
+
+860:    cmdForwardDOC.Visible = True
+870:    cmdForwardMHT.Visible = True
+880:    cmdForwardPDF.Visible = True
+890:    cmdForwardXPS.Visible = True
+900:    cmdForwardRTF.Visible = True
+910:    cmdForwardDOCX.Visible = True
+920:    cmdForwardODT.Visible = True
+930:    cmdMergeAllForwardDOC.Visible = blnMultipleMode
+940:    cmdMergeAllForwardMHT.Visible = blnMultipleMode
+950:    cmdMergeAllForwardPDF.Visible = blnMultipleMode
+960:    cmdMergeAllForwardXPS.Visible = blnMultipleMode
+970:    cmdMergeAllForwardRTF.Visible = blnMultipleMode
+980:    cmdMergeAllForwardDOCX.Visible = blnMultipleMode
+990:    cmdMergeAllForwardODT.Visible = blnMultipleMode
+
+1000:   Exit Sub
+push_error:
+1010:   subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "Toolbar.Explorer.ForwardAsAttachment_ShowRelevantButtons")
+    End Sub
 End Class

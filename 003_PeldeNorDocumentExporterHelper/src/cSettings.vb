@@ -76,6 +76,12 @@ Public Class cSettings
     Public strBatchDefaultNameSeparatorTask As String = "Under Score (_)"
     Public strBatchDefaultNameSeparatorTask2 As String = "Under Score (_)"
 
+    'Batch export (fBatchExport)
+    Public strBatchFolderPath As String = ""
+    Public intBatchOverwrite As Integer = 0
+    Public intBatchNamingOption As Integer = 0
+    Public strGenericName As String = "Document"
+
     'Ribbon
     Public InspectorRibbonPlacement As Integer = mGlobal.enInspectorRibbonPlacement.INSPECTOR_FIRST_PLACEMENT
     Public ExplorerRibbonPlacement As Integer = mGlobal.enExplorerRibbonPlacement.EXPLORER_FIRST_PLACEMENT

@@ -1,0 +1,119 @@
+Imports System.Windows.Forms
+Imports AddinExpress.MSO
+Imports PeldeNor.DocumentExporterAddin
+Imports PeldeNor.DocumentExporterHelper
+Imports Outlook = Microsoft.Office.Interop.Outlook
+
+''' <summary>
+''' The add-in's start inside the host, its ribbon state and its end of the pipe (issue 4).
+''' </summary>
+Public Class AddinStartTests
+
+    Private Function Visible(ByVal objSession As AddinSession, ByVal strName As String) As Boolean
+        Return CType(objSession.Control(strName), ADXRibbonItem).Visible
+    End Function
+
+    <Fact>
+    Public Sub Start_RunsInTrialWithItsTabAndCaptions()
+        Dim objSession As AddinSession = AddinSession.Current()
+
+        Assert.True(mGlobal.blnAddinMode)
+        Assert.NotEqual("", mGlobal.objGlobalSettings.strLicenseXML)
+        Assert.True(mLicense.blnEval)
+        Assert.InRange(mLicense.intRemainingdays, 1, mLicense.intTotalTrialDays)
+        Assert.True(Visible(objSession, "objExplorerRibbonTab"))
+        Assert.Equal("Email to PDF (" & mFunctions.fncAppVersion() & ")", CType(objSession.Control("objExplorerRibbonTabGroup"), ADXRibbonGroup).Caption)
+        Assert.Equal(mLanguages.LANG_EXPORT_AS, CType(objSession.Control("dnExportPopup"), ADXRibbonItem).Caption)
+        Assert.True(Visible(objSession, "dnExportPopup"))
+    End Sub
+
+    <Fact>
+    Public Sub RibbonState_FollowsSelectionAndFolder()
+        Dim objSession As AddinSession = AddinSession.Current()
+        Dim strInbox As String = Path.Combine(objSession.strMailbox, "Inbox", "Ribbon")
+        TestFiles.WriteMail(strInbox, "a", "First", "one")
+        TestFiles.WriteMail(strInbox, "b", "Second", "two")
+        objSession.OpenFolder("Ribbon")
+
+        objSession.SelectItems()
+        Assert.False(Visible(objSession, "cmdExportRibbonXPS_multi"))
+        Assert.False(Visible(objSession, "cmdForwardRibbonXPS_multi"))
+        objSession.SelectItems(1)
+        Assert.True(Visible(objSession, "cmdExportRibbonXPS_multi"))
+        Assert.True(Visible(objSession, "cmdForwardRibbonXPS_multi"))
+        Assert.False(Visible(objSession, "cmdExportRibbonMergeAllPDF"))
+        Assert.False(Visible(objSession, "cmdForwardRibbonMergeAllPDF"))
+        objSession.SelectItems(1, 2)
+        Assert.True(Visible(objSession, "cmdExportRibbonMergeAllPDF"))
+        Assert.True(Visible(objSession, "cmdForwardRibbonMergeAllPDF"))
+
+        For Each objCase In {New With {.Folder = Outlook.OlDefaultFolders.olFolderCalendar, .A = True, .T = False},
+                             New With {.Folder = Outlook.OlDefaultFolders.olFolderTasks, .A = False, .T = True},
+                             New With {.Folder = Outlook.OlDefaultFolders.olFolderInbox, .A = False, .T = False}}
+            objSession.objExplorer.CurrentFolder = objSession.objApp.Session.GetDefaultFolder(objCase.Folder)
+            objSession.Events.RaiseExplorerFolderSwitch(objSession.objExplorer)
+            Assert.Equal(objCase.A, Visible(objSession, "objExplorerRibbonTab_A"))
+            Assert.Equal(objCase.T, Visible(objSession, "objExplorerRibbonTab_T"))
+            Assert.True(Visible(objSession, "objExplorerRibbonTab"))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RibbonPlacement_FollowsTheSettings()
+        Dim objSession As AddinSession = AddinSession.Current()
+        Dim objGroup As ADXRibbonGroup = CType(objSession.Control("objExplorerRibbonTabGroup"), ADXRibbonGroup)
+        Dim objTab As ADXRibbonTab = CType(objSession.Control("objExplorerRibbonTab"), ADXRibbonTab)
+        Try
+            mGlobal.objGlobalSettings.ExplorerRibbonPlacement = mGlobal.enExplorerRibbonPlacement.EXPLORER_LAST_PLACEMENT
+            mGlobal.objGlobalSettings.WriteSettings()
+            objSession.objModule.RaiseOnRibbonBeforeCreate("Microsoft.Outlook.Explorer")
+            Assert.Equal("TabMail", objTab.IdMso)
+            Assert.Equal("", objGroup.InsertBeforeIdMso)
+
+            mGlobal.objGlobalSettings.intUseDedicatedRibbonTabExplorer = 1
+            mGlobal.objGlobalSettings.ExplorerRibbonPlacement = mGlobal.enExplorerRibbonPlacement.EXPLORER_FIRST_PLACEMENT
+            mGlobal.objGlobalSettings.WriteSettings()
+            objSession.objModule.RaiseOnRibbonBeforeCreate("Microsoft.Outlook.Explorer")
+            Assert.Equal("", objTab.IdMso)
+            Assert.Equal("TabMail", objTab.InsertBeforeIdMso)
+        Finally
+            mGlobal.objGlobalSettings.intUseDedicatedRibbonTabExplorer = 0
+            mGlobal.objGlobalSettings.WriteSettings()
+            objSession.objModule.RaiseOnRibbonBeforeCreate("Microsoft.Outlook.Explorer")
+        End Try
+        Assert.Equal("GroupMailNew", objGroup.InsertBeforeIdMso)
+    End Sub
+
+    <Fact>
+    Public Sub Pipe_DocumentMessageShowsThePopup()
+        AddinSession.Current()
+        mInterProcess.subSendMessage("DOC_GENERATED|PDF|/home/user/Report.pdf")
+        Assert.True(AddinSession.WaitFor(Function() AddinSession.PopupText().Contains("/home/user/Report.pdf"), 20))
+        Assert.Contains("PDF", AddinSession.PopupText())
+    End Sub
+
+    <Fact>
+    Public Sub Pipe_ExceptionShowsTheReportWhoseButtonDraftsAMailToSupport()
+        Dim objSession As AddinSession = AddinSession.Current()
+        Dim strReport As String = ""
+        Dim objTimer As New Timer With {.Interval = 200}
+        AddHandler objTimer.Tick, Sub()
+                                      Dim objForm As Form = Application.OpenForms.OfType(Of frmErrorReport)().FirstOrDefault(Function(f) f.Visible)
+                                      If objForm Is Nothing Then Exit Sub
+                                      objTimer.Stop()
+                                      strReport = objForm.Controls.Find("txtReport", True)(0).Text
+                                      CType(objForm.Controls.Find("cmdOpenEmail", True)(0), Button).PerformClick()
+                                  End Sub
+        objTimer.Start()
+        mInterProcess.subSendMessage("SHOW_EXCEPTION|Email to PDF for Outlook: [APP_VERSION]" & vbNewLine & "Exception Description: disk full")
+
+        Dim objDrafts As Outlook.MAPIFolder = objSession.objApp.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderDrafts)
+        Assert.True(AddinSession.WaitFor(Function() objDrafts.Items.Count > 0, 20))
+        objTimer.Dispose()
+        Assert.Contains("Email to PDF for Outlook: " & mFunctions.fncAppVersion(), strReport)
+        Dim objMail As Object = objDrafts.Items(objDrafts.Items.Count)
+        Assert.Equal("errors@support.example", objMail.To)
+        Assert.Contains("disk full", objMail.Body)
+    End Sub
+
+End Class
