@@ -15,6 +15,7 @@ Public Class HelperTests
     <Fact>
     Public Sub ParentFolder_KeepsItsTrailingBackslash()
         Assert.Equal("C:\a\", mWordAutomation.GetParentFolderFromChildFolderPath("C:\a\b\"))
+        Assert.Equal("/home/a/", mWordAutomation.GetParentFolderFromChildFolderPath("/home/a/Report.pdf"))
         Assert.Equal("", mWordAutomation.GetParentFolderFromChildFolderPath("nofolder"))
     End Sub
 
@@ -29,7 +30,10 @@ Public Class HelperTests
         Assert.True(mTIFF.SplitMultiTIFF(strTiff, strOut))
         Assert.Equal(3, Directory.GetFiles(strOut).Length)
         For intFrame As Integer = 0 To 2
-            Assert.True(File.Exists(Path.Combine(strOut, intFrame & ".TIF")))
+            Using objFrame As New System.Drawing.Bitmap(Path.Combine(strOut, intFrame & ".TIF"))
+                Assert.Equal(40, objFrame.Width)
+                Assert.Equal(60 * intFrame + 40, CInt(objFrame.GetPixel(5, 5).R))
+            End Using
         Next
     End Sub
 

@@ -14,30 +14,34 @@ Public Module TestFiles
     End Function
 
     ''' <summary>
-    ''' A grey, uncompressed TIFF of intFrames pages of 40 x 30 pixels, written byte by byte.
+    ''' An uncompressed RGB TIFF of intFrames pages of 40 x 30 pixels, written byte by byte; the red
+    ''' value of page N is 60 * N + 40.
     ''' </summary>
     Public Sub WriteTiff(ByVal strPath As String, ByVal intFrames As Integer)
-        Const intWidth As Integer = 40, intHeight As Integer = 30
+        Const intWidth As Integer = 40, intHeight As Integer = 30, intSize As Integer = intWidth * intHeight * 3
         Using objWriter As New BinaryWriter(File.Create(strPath))
             objWriter.Write(New Byte() {&H49, &H49, 42, 0})
             objWriter.Write(8)
             For intFrame As Integer = 0 To intFrames - 1
-                Dim intPixels As Integer = CInt(objWriter.BaseStream.Position) + 2 + 8 * 12 + 4
-                Dim intNext As Integer = If(intFrame = intFrames - 1, 0, intPixels + intWidth * intHeight)
-                objWriter.Write(CShort(8))
-                For Each arrEntry As Integer() In New Integer()() {New Integer() {256, 3, intWidth}, New Integer() {257, 3, intHeight}, New Integer() {258, 3, 8}, New Integer() {259, 3, 1}, New Integer() {262, 3, 1}, New Integer() {273, 4, intPixels}, New Integer() {278, 3, intHeight}, New Integer() {279, 4, intWidth * intHeight}}
+                Dim intBits As Integer = CInt(objWriter.BaseStream.Position) + 2 + 9 * 12 + 4
+                Dim intPixels As Integer = intBits + 6
+                objWriter.Write(CShort(9))
+                For Each arrEntry As Integer() In New Integer()() {New Integer() {256, 3, 1, intWidth}, New Integer() {257, 3, 1, intHeight}, New Integer() {258, 3, 3, intBits}, New Integer() {259, 3, 1, 1}, New Integer() {262, 3, 1, 2}, New Integer() {273, 4, 1, intPixels}, New Integer() {277, 3, 1, 3}, New Integer() {278, 3, 1, intHeight}, New Integer() {279, 4, 1, intSize}}
                     objWriter.Write(CShort(arrEntry(0)))
                     objWriter.Write(CShort(arrEntry(1)))
-                    objWriter.Write(1)
-                    If arrEntry(1) = 3 Then
-                        objWriter.Write(CShort(arrEntry(2)))
+                    objWriter.Write(arrEntry(2))
+                    If arrEntry(1) = 3 And arrEntry(2) = 1 Then
+                        objWriter.Write(CShort(arrEntry(3)))
                         objWriter.Write(CShort(0))
                     Else
-                        objWriter.Write(arrEntry(2))
+                        objWriter.Write(arrEntry(3))
                     End If
                 Next
-                objWriter.Write(intNext)
-                objWriter.Write(Enumerable.Repeat(CByte(60 * intFrame + 40), intWidth * intHeight).ToArray())
+                objWriter.Write(If(intFrame = intFrames - 1, 0, intPixels + intSize))
+                objWriter.Write(New Short() {8, 8, 8}.SelectMany(Function(i) BitConverter.GetBytes(i)).ToArray())
+                For intPixel As Integer = 1 To intWidth * intHeight
+                    objWriter.Write(New Byte() {CByte(60 * intFrame + 40), 100, 200})
+                Next
             Next
         End Using
     End Sub

@@ -79,8 +79,10 @@ Public Function SplitMultiTIFF(pstrInputFilePath As String, pstrOutputPath As St
 
 200:        objTIFFImage.SelectActiveFrame(objFrameDimension, intPage)
 
-210:        Using objFrameFile As New FileStream(pstrOutputPath & "\" & intPage & ".TIF", FileMode.Create)
-                objTIFFImage.Save(objFrameFile, imageEncoder, Nothing)
+            ' The active frame is copied to a bitmap of its own and saved through a stream: Mono's
+            ' libgdiplus writes a broken file when the multi-frame image itself is saved.
+210:        Using objFrameFile As New FileStream(pstrOutputPath & "\" & intPage & ".TIF", FileMode.Create), objFrame As New Bitmap(objTIFFImage)
+                objFrame.Save(objFrameFile, imageEncoder, Nothing)
             End Using
 
         Next

@@ -342,11 +342,11 @@ PROC_ERR:
         Dim lngSlash As Long
 
 30:
-        lngSlash = InStrRev(strParentFolder, "\")    '' Only change InStr routines to use InStrRev
+        lngSlash = Math.Max(InStrRev(strParentFolder, "\"), InStrRev(strParentFolder, "/"))    '' Only change InStr routines to use InStrRev
 
 40:
-        ' The result keeps its trailing backslash: "C:\a\b\" gives "C:\a\". A path with no
-        ' backslash gives an empty string.
+        ' The result keeps its trailing separator ("\" or "/"): "C:\a\b\" gives "C:\a\". A path
+        ' with neither gives an empty string.
         strParentFolder = Left(strFolderPath, lngSlash)
 
 50:
