@@ -116,4 +116,22 @@ Public Class AddinStartTests
         Assert.Contains("disk full", objMail.Body)
     End Sub
 
+    <Fact>
+    Public Sub HostExample_StartsShowsTheRibbonAndEndsTheAddin()
+        Dim strMailbox As String = TestFiles.NewFolder()
+        TestFiles.WriteMail(Path.Combine(strMailbox, "Inbox"), "a", "First", "one")
+        Dim strPipeFolder As String = TestFiles.NewFolder()
+        Dim objStart As New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OutlookHost.exe"), """" & strMailbox & """ --select 1 --exit-after 3") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        objStart.EnvironmentVariables("TMPDIR") = strPipeFolder
+
+        Using objHost As Process = Process.Start(objStart)
+            Dim strOutput As String = objHost.StandardOutput.ReadToEnd()
+            Assert.True(objHost.WaitForExit(60000))
+            Assert.Equal(0, objHost.ExitCode)
+            Assert.Contains("Ribbon tab: Email to PDF", strOutput)
+            Assert.Contains("[cmdExportRibbonXPS_multi]", strOutput)
+            Assert.Contains("Closed: Quit and AddinFinalize raised", strOutput)
+        End Using
+    End Sub
+
 End Class

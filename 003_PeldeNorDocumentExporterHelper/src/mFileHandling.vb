@@ -134,12 +134,14 @@ Public Module mFileHandling
     Public Sub subExecute(ByVal strFile As String, Optional ByVal strParameters As String = "", Optional ByVal strWorkingFolder As String = "")
 10:     On Error GoTo lblErrorHandler
         Dim objStartInfo As New ProcessStartInfo
-20:     Dim strLocalProgram As String = fncClearEndSlash(GetAppFolderPath()) & "\" & strFile & ".exe"
+20:     Dim strLocalProgram As String = System.IO.Path.Combine(GetAppFolderPath(), strFile & ".exe")
 30:     If InStr(strFile, "\") = 0 And InStr(strFile, ":") = 0 And My.Computer.FileSystem.FileExists(strLocalProgram) Then
 40:         strFile = strLocalProgram
 50:     End If
 60:     objStartInfo.FileName = strFile
-70:     objStartInfo.Arguments = strParameters
+        ' Where "/" is the separator (Mono), the arguments are split like a shell's and "\" escapes
+        ' the next character, so each "\" of a path is doubled to arrive as it was sent.
+70:     objStartInfo.Arguments = If(System.IO.Path.DirectorySeparatorChar = "/"c, Replace(strParameters, "\", "\\"), strParameters)
 80:     If strWorkingFolder <> "" Then objStartInfo.WorkingDirectory = strWorkingFolder
 90:     objStartInfo.UseShellExecute = True
 100:    Process.Start(objStartInfo)
