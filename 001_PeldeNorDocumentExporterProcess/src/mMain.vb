@@ -294,7 +294,8 @@ Module mMain
 1300:                   Dim strFileFormatName As String = GetDocumentFormatName(iFileFormat)
 1310:                   Dim bolPassForwardFinalFileOutput As Boolean = False
 
-1320:                   If strMergeFilePath <> "" Then
+                        ' Separate mode's result is a list of files, so the mail's file is reported.
+1320:                   If strMergeFilePath <> "" And intChosenPDFExportFile <> enPDFExportMode.LINK_BODY_SEPARATE_PDF Then
 1330:                       If My.Computer.FileSystem.FileExists(strMergeFilePath) Then
 1340:                           bolPassForwardFinalFileOutput = True
 1350:                           strFinalOutputFile = strMergeFilePath
@@ -1217,8 +1218,8 @@ ErrHandler:
                     strTagName = "All_Attachments_and_Email"
                 End If
 
-                ' The attachment count is appended later to the converted path, not inside these
-                ' parentheses.
+                ' The attachment count goes into these parentheses later, when the converted mail
+                ' PDF is renamed.
                 strTagName = strTagName & "(" & strFileName & ")"
 
 190:    End Select
@@ -1360,13 +1361,13 @@ ErrHandler:
 700:        blnPDFOnUserPassword = False
 
 710:    ElseIf intChosenPDFStickyFile = enPDFExportMode.LINK_BODY_STICKY_PDF Then
-720:        strMergedPDF = strEmailPDFFilePath & "(" & CStr(lngTotalPDF) & ")"
+720:        strMergedPDF = Replace(strEmailPDFFilePath, "().pdf", "(" & CStr(lngTotalPDF) & ").pdf")
 
 730:        On Error Resume Next
 740:        My.Computer.FileSystem.MoveFile(strEmailPDFFilePath, strMergedPDF)
 750:        If Err.Number Then
                 ' If the rename fails, the merger writes to the unrenamed mail PDF. Example: with
-                ' 2 files, the converted path P is moved to P & "(2)".
+                ' 2 files, "...().pdf" is moved to "...(2).pdf".
                 strMergedPDF = strEmailPDFFilePath
             End If
 

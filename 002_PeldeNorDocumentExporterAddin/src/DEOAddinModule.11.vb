@@ -571,4 +571,30 @@ L0:
 
 #End Region
 
+#Region "Outlook 2007 toolbar: Help menu"
+    ''' <summary>
+    ''' The Help menu of the Outlook 2007 toolbar: the same calls and addresses as the ribbon's
+    ''' cmdHelpPDF, cmdPurchaseNowRibbon, cmdVideoTourRibbon, cmdProductPageRibbon and cmdAboutRibbon.
+    ''' </summary>
+    Private Sub cmdHelpTopics_Click(sender As Object) Handles cmdHelpTopics.Click
+        mMain.OpenHelpPDFFile()
+    End Sub
+
+    Private Sub cmdPurchaseNow_Click(sender As Object) Handles cmdPurchaseNow.Click
+        mFileHandling.ExecuteShell("https://www.vendor.example/EmailToPDF/purchase.asp")
+    End Sub
+
+    Private Sub cmdVideoTour_Click(sender As Object) Handles cmdVideoTour.Click
+        mFileHandling.ExecuteShell("https://www.vendor.example/EmailToPDF/videos/")
+    End Sub
+
+    Private Sub cmdProductPage_Click(sender As Object) Handles cmdProductPage.Click
+        mFileHandling.ExecuteShell("https://www.vendor.example/EmailToPDF/")
+    End Sub
+
+    Private Sub cmdAbout_Click(sender As Object) Handles cmdAbout.Click
+        mMain.ShowAbout()
+    End Sub
+#End Region
+
 End Class

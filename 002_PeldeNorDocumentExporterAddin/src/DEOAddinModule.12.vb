@@ -231,4 +231,221 @@ errhandler:
 
 #End Region
 
+#Region "Buttons without a handler"
+
+    ''' <summary>
+    ''' The explorer toolbar's buttons and the explorer ribbon's export and forward menu items, made
+    ''' as their _A and _T twins: one document each (PDF in the individual mode), merged, forwarded
+    ''' one each, or forwarded merged.
+    ''' </summary>
+    Private Sub cmdPDF_Click(ByVal sender As Object) Handles cmdPDF.Click
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.PDF, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdXPS_Click(ByVal sender As Object) Handles cmdXPS.Click
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.XPS, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdDOC_Click(ByVal sender As Object) Handles cmdDOC.Click
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.Doc, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdDOCX_Click(ByVal sender As Object) Handles cmdDOCX.Click
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.DOCX, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdMHT_Click(ByVal sender As Object) Handles cmdMHT.Click
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.MHT, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdHTML_Click(ByVal sender As Object) Handles cmdHTML.Click
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.HTML, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdRTF_Click(ByVal sender As Object) Handles cmdRTF.Click
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.RTF, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdODT_Click(ByVal sender As Object) Handles cmdODT.Click
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.ODT, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdMergeAllPDF_Click(ByVal sender As Object) Handles cmdMergeAllPDF.Click
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.PDF)
+    End Sub
+
+    Private Sub cmdMergeAllXPS_Click(ByVal sender As Object) Handles cmdMergeAllXPS.Click
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.XPS)
+    End Sub
+
+    Private Sub cmdMergeAllDoc_Click(ByVal sender As Object) Handles cmdMergeAllDoc.Click
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.Doc)
+    End Sub
+
+    Private Sub cmdMergeAllDOCX_Click(ByVal sender As Object) Handles cmdMergeAllDOCX.Click
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.DOCX)
+    End Sub
+
+    Private Sub cmdMergeAllMHT_Click(ByVal sender As Object) Handles cmdMergeAllMHT.Click
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.MHT)
+    End Sub
+
+    Private Sub cmdMergeAllHTML_Click(ByVal sender As Object) Handles cmdMergeAllHTML.Click
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.HTML)
+    End Sub
+
+    Private Sub cmdMergeAllRTF_Click(ByVal sender As Object) Handles cmdMergeAllRTF.Click
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.RTF)
+    End Sub
+
+    Private Sub cmdMergeAllODT_Click(ByVal sender As Object) Handles cmdMergeAllODT.Click
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.ODT)
+    End Sub
+
+    Private Sub cmdForwardPDF_Click(ByVal sender As Object) Handles cmdForwardPDF.Click
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.PDF, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardXPS_Click(ByVal sender As Object) Handles cmdForwardXPS.Click
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.XPS, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardDOC_Click(ByVal sender As Object) Handles cmdForwardDOC.Click
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.Doc, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardDOCX_Click(ByVal sender As Object) Handles cmdForwardDOCX.Click
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.DOCX, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardMHT_Click(ByVal sender As Object) Handles cmdForwardMHT.Click
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.MHT, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardRTF_Click(ByVal sender As Object) Handles cmdForwardRTF.Click
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.RTF, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardODT_Click(ByVal sender As Object) Handles cmdForwardODT.Click
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.ODT, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdMergeAllForwardPDF_Click(ByVal sender As Object) Handles cmdMergeAllForwardPDF.Click
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.PDF)
+    End Sub
+
+    Private Sub cmdMergeAllForwardXPS_Click(ByVal sender As Object) Handles cmdMergeAllForwardXPS.Click
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.XPS)
+    End Sub
+
+    Private Sub cmdMergeAllForwardDOC_Click(ByVal sender As Object) Handles cmdMergeAllForwardDOC.Click
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.Doc)
+    End Sub
+
+    Private Sub cmdMergeAllForwardDOCX_Click(ByVal sender As Object) Handles cmdMergeAllForwardDOCX.Click
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.DOCX)
+    End Sub
+
+    Private Sub cmdMergeAllForwardMHT_Click(ByVal sender As Object) Handles cmdMergeAllForwardMHT.Click
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.MHT)
+    End Sub
+
+    Private Sub cmdMergeAllForwardRTF_Click(ByVal sender As Object) Handles cmdMergeAllForwardRTF.Click
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.RTF)
+    End Sub
+
+    Private Sub cmdMergeAllForwardODT_Click(ByVal sender As Object) Handles cmdMergeAllForwardODT.Click
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.ODT)
+    End Sub
+
+    Private Sub cmdExportRibbonXPS_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonXPS_multi.OnClick
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.XPS, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdExportRibbonDOCX_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonDOCX_multi.OnClick
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.DOCX, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdExportRibbonDOC_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonDOC_multi.OnClick
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.Doc, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdExportRibbonMHT_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonMHT_multi.OnClick
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.MHT, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdExportRibbonRTF_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonRTF_multi.OnClick
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.RTF, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdExportRibbonODT_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonODT_multi.OnClick
+        mMain.ExportSelectedItemsSingleMode(enDocumentExportFormat.ODT, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdExportRibbonMergeAllPDF_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonMergeAllPDF.OnClick
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.PDF)
+    End Sub
+
+    Private Sub cmdExportRibbonMergeAllXPS_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonMergeAllXPS.OnClick
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.XPS)
+    End Sub
+
+    Private Sub cmdExportRibbonMergeAllDOCX_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonMergeAllDOCX.OnClick
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.DOCX)
+    End Sub
+
+    Private Sub cmdExportRibbonMergeAllDoc_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonMergeAllDoc.OnClick
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.Doc)
+    End Sub
+
+    Private Sub cmdExportRibbonMergeAllMHT_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonMergeAllMHT.OnClick
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.MHT)
+    End Sub
+
+    Private Sub cmdExportRibbonMergeAllRTF_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonMergeAllRTF.OnClick
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.RTF)
+    End Sub
+
+    Private Sub cmdExportRibbonMergeAllODT_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdExportRibbonMergeAllODT.OnClick
+        mMain.ExportSelectedItemsMergeMode(enDocumentExportFormat.ODT)
+    End Sub
+
+    Private Sub cmdForwardRibbonXPS_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonXPS_multi.OnClick
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.XPS, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardRibbonDOCX_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonDOCX_multi.OnClick
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.DOCX, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardRibbonDOC_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonDOC_multi.OnClick
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.Doc, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardRibbonMHT_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonMHT_multi.OnClick
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.MHT, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardRibbonRTF_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonRTF_multi.OnClick
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.RTF, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardRibbonODT_multi_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonODT_multi.OnClick
+        mMain.AttachAndForwardSelectedItemsSingleMode(enDocumentExportFormat.ODT, mGlobal.enPDFExportMode.None)
+    End Sub
+
+    Private Sub cmdForwardRibbonMergeAllPDF_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonMergeAllPDF.OnClick
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.PDF)
+    End Sub
+
+    Private Sub cmdForwardRibbonMergeAllXPS_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonMergeAllXPS.OnClick
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.XPS)
+    End Sub
+
+    Private Sub cmdForwardRibbonMergeAllDOCX_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdForwardRibbonMergeAllDOCX.OnClick
+        mMain.AttachAndForwardSelectedItemsMergeMode(enDocumentExportFormat.DOCX)
+    End Sub
+
+#End Region
+
 End Class

@@ -156,7 +156,7 @@ L0:
 60:         Me.lblWarning.Text = Replace(LANG_FOLDER_ALREADY_MONITORED, "[X]", Me.txtSelectedFolder.Text)
 70:         Exit Sub
 80:     End If
-90:     If Me.txtDestinationFolder.Text = "" Then
+90:     If Not My.Computer.FileSystem.DirectoryExists(Me.txtDestinationFolder.Text) Then
 100:        Me.lblWarning.Text = LANG_CHOOSE_VALID_FOLDER
 110:        Exit Sub
 120:    End If

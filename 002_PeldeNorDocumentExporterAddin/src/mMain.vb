@@ -18,19 +18,24 @@ Partial Public Module mMain
     Public fPopupMessage As New frmPopupMessage
 
     ''' <summary>
-    ''' Runs once Outlook has started the add-in (AddinStartupComplete): loads the settings,
-    ''' starts the trial on a first start, reads the licence state, applies it to the ribbon and
-    ''' starts monitoring the folders the settings name.
+    ''' Runs once Outlook has started the add-in (AddinStartupComplete): joins Outlook's session,
+    ''' loads the settings, starts the trial on a first start, reads the licence state, applies it
+    ''' to the ribbon and starts monitoring the folders the settings name.
     ''' </summary>
     Public Sub subMain()
 10:     On Error GoTo L0
 20:     blnAddinMode = True
+        'the session's namespace (oua is the host's application)
+25:     subGetOutlook()
 30:     objGlobalSettings = New cSettings
 40:     objGlobalSettings.ReadSettings()
         'a first start begins the trial
 50:     If objGlobalSettings.strLicenseXML = "" Then mLicense.subMarkItem()
 60:     mLicense.subGetLicense()
 70:     If DEOAddinModule.CurrentInstance IsNot Nothing Then DEOAddinModule.CurrentInstance.SetExplorerButtonsLicenseVisibility()
+        'monitoring goes on across restarts
+75:     RefreshMonitorMailFolders()
+77:     RefreshMonitorMailFoldersStickyPDF()
 80:     Exit Sub
 L0:
 90:     subGlobalErrorHandler(Err.Description, Err.Number, Erl, "Main.subMain")

@@ -134,6 +134,8 @@ lblErrorHandler:
 50:     Next
 60:     mFunctions.WriteSettingToRegistry("", "objMonitoredFolders", objMonitoredFolders.ToStringValues())
 70:     mFunctions.WriteSettingToRegistry("", "objMonitoredFoldersStickyPDF", objMonitoredFoldersStickyPDF.ToStringValues(vbNewLine))
+        'written through at once, so a program started next (the Process) reads them
+75:     mFunctions.subFlushSettings()
 lblExit:
 80:     Exit Sub
 lblErrorHandler:
@@ -147,6 +149,7 @@ lblErrorHandler:
     Public Sub WriteRegLicense(ByVal strXML As String)
 10:     strLicenseXML = strXML
 20:     mFunctions.WriteSettingToRegistry("", "strLicenseXML", strXML)
+30:     mFunctions.subFlushSettings()
     End Sub
 
 End Class

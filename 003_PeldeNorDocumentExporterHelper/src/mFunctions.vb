@@ -32,6 +32,18 @@ Public Module mFunctions
         Return mRegistry.WriteToRegistry(RegistryHive.CurrentUser, fncSettingsKey(strSubKey), strValueName, CStr(objValue))
     End Function
 
+    ''' <summary>
+    ''' Writes the settings key to its store now (Mono keeps the registry in a file that it
+    ''' otherwise writes a few seconds later).
+    ''' </summary>
+    Public Sub subFlushSettings()
+10:     On Error Resume Next
+20:     Using objKey As RegistryKey = Registry.CurrentUser.OpenSubKey(SETTINGS_REGISTRY_KEY)
+30:         If objKey IsNot Nothing Then objKey.Flush()
+        End Using
+40:     Err.Clear()
+    End Sub
+
     Private Function fncSettingsKey(ByVal strSubKey As String) As String
         If strSubKey = "" Then Return SETTINGS_REGISTRY_KEY
         Return SETTINGS_REGISTRY_KEY & "\" & strSubKey
