@@ -110,7 +110,7 @@ Public Class ExportTests
         Assert.True(AddinSession.WaitFor(Function() {"Body text 1", "Body text 2", "Body text 3"}.All(Function(s) File.ReadAllText(Path.Combine(strOut, "Three.rtf")).Contains(s)), 5))
     End Sub
 
-    <Fact(Skip:="Passes alone and with its class; in the whole run the forwarded mail is not displayed within the wait (open fault, see issue 5).")>
+    <Fact>
     Public Sub SelectedMails_AreForwardedOneEachAndMerged()
         Dim objSession As AddinSession = AddinSession.Current()
         OpenMails(objSession, "Fwd", 3)
@@ -123,7 +123,7 @@ Public Class ExportTests
         Assert.Equal({"Mail 2 of Fwd.pdf"}, CType(objMail.Attachments, IEnumerable).Cast(Of Object).Select(Function(a) CStr(a.FileName)))
     End Sub
 
-    <Fact(Skip:="Passes alone and with its class; in the whole run the forwarded mail is not displayed within the wait (open fault, see issue 5).")>
+    <Fact>
     Public Sub OpenMail_AppointmentAndTask_AreExportedFromTheirButtons()
         Dim objSession As AddinSession = AddinSession.Current()
         Dim strOut As String = TestFiles.NewFolder()

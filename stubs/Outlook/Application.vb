@@ -43,6 +43,7 @@ Namespace Microsoft.Office.Interop.Outlook
             Me.Mb = mb
             ExplorerList = New Explorers(Me)
             Last = Me
+            mb.State = Me
         End Sub
     End Class
 

@@ -17,6 +17,8 @@ Namespace Microsoft.Office.Interop.Outlook
         Friend ReadOnly Session As [NameSpace]
         Private Shared ReadOnly Opened As New Dictionary(Of String, Mailbox)
         Friend Shared LastOpened As Mailbox
+        ''' <summary>The state of the Application opened on this mailbox last, where its items display.</summary>
+        Friend State As AppState
 
         Private Sub New(root As String)
             Me.Root = root

@@ -228,9 +228,10 @@ Namespace Microsoft.Office.Interop.Outlook
             Next
             Console.Out.Flush()
             Dim insp As Inspector = Nothing
-            If AppState.Last IsNot Nothing Then
-                insp = New Inspector(AppState.Last, Me)
-                AppState.Last.Inspectors.Add(insp)
+            Dim st As AppState = If(Mb IsNot Nothing AndAlso Mb.State IsNot Nothing, Mb.State, AppState.Last)
+            If st IsNot Nothing Then
+                insp = New Inspector(st, Me)
+                st.Inspectors.Add(insp)
                 insp.Activate()
             End If
             StubWindows.ShowLines(If(Subject = "", "Untitled", Subject), lines, insp, Modal IsNot Nothing AndAlso CBool(Modal))
