@@ -153,8 +153,11 @@ Public Class ProcessTests
         Dim strDir As String = TestFiles.NewFolder()
         Dim arrBodies As String() = {WriteBody(strDir, "a", "Mail A"), WriteBody(strDir, "b", "Mail B")}
         Dim strTemp As String = Path.GetTempPath() & Guid.NewGuid().ToString("N")
-        RunProcess(Nothing, WriteBatch(strDir, Nothing, {"17", arrBodies(0), Path.Combine(strDir, "A"), ""}, {"17", arrBodies(1), Path.Combine(strDir, "B"), ""}), 0, 0)
-        Assert.True(File.Exists(Path.Combine(strDir, "A.pdf")) And File.Exists(Path.Combine(strDir, "B.pdf")))
+        Dim strAttachments As String = Directory.CreateDirectory(Path.Combine(strDir, "attachments")).FullName
+        File.WriteAllText(Path.Combine(strAttachments, "notes.txt"), "Notes text")
+        RunProcess(Nothing, WriteBatch(strDir, Nothing, {"17", arrBodies(0), Path.Combine(strDir, "A"), strAttachments}, {"17", arrBodies(1), Path.Combine(strDir, "B"), ""}), 0, 0)
+        ' B has no attachments: A's are not converted again for it
+        Assert.Equal({"A.pdf", "B.pdf", "notes.pdf"}, Directory.GetFiles(strDir, "*.pdf").Select(AddressOf Path.GetFileName).OrderBy(Function(s) s, StringComparer.Ordinal))
         WritePdf(Path.Combine(strDir, "Existing.pdf"), 2)
         For Each strTarget As String In {"All", "Existing"}
             RunProcess(Popup(strTarget & ".pdf"), WriteBatch(strDir, Path.Combine(strDir, strTarget), {"17", arrBodies(0), strTemp & "A", ""}, {"17", arrBodies(1), strTemp & "B", ""}), 0, -1, -1, If(strTarget = "All", 0, -1))

@@ -1056,6 +1056,8 @@ ErrHandler:
 
 430:                intConvertFileProgress = objNodeList.Item(intCount).ChildNodes.Item(0).ChildNodes(0).InnerText
 440:                On Error Resume Next
+                    'an empty folder field leaves the read below failing: no record keeps the one before's folder
+445:                strAttachmentsFolder = ""
 450:                strConvertedDocumentsFiles = objNodeList.Item(intCount).ChildNodes.Item(1).ChildNodes(0).InnerText
 460:                strPdf1 = objNodeList.Item(intCount).ChildNodes.Item(2).ChildNodes(0).InnerText
 470:                strAttachmentsFolder = objNodeList.Item(intCount).ChildNodes.Item(3).ChildNodes(0).InnerText
