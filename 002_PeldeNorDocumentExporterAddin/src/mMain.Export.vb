@@ -247,9 +247,10 @@ L0:
 100:        If blnPDF Then
 110:            AddConvertFile(xRoot, "Format", CStr(intFormat), "SourceFile", strSavedFile, "DestinationFile", strTempFile, "AttachmentTempFolder", strAttachmentFolder)
 120:        Else
-130:            Dim objBody As Match = Regex.Match(My.Computer.FileSystem.ReadAllText(strSavedFile), "<body[^>]*>(.*)</body>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+125:            Dim strHTML As String = My.Computer.FileSystem.ReadAllText(strSavedFile)
+130:            Dim objBody As Match = Regex.Match(strHTML, "<body[^>]*>(.*)</body>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
 140:            If strJoinedHTML <> "" Then strJoinedHTML = strJoinedHTML & "<br style=""page-break-before:always"">"
-150:            strJoinedHTML = strJoinedHTML & If(objBody.Success, objBody.Groups(1).Value, My.Computer.FileSystem.ReadAllText(strSavedFile))
+150:            strJoinedHTML = strJoinedHTML & If(objBody.Success, objBody.Groups(1).Value, strHTML)
 160:        End If
 170:    Next
 180:    If Not blnPDF Then
