@@ -104,11 +104,14 @@ Public Class AddinStartTests
                                       strReport = objForm.Controls.Find("txtReport", True)(0).Text
                                       CType(objForm.Controls.Find("cmdOpenEmail", True)(0), Button).PerformClick()
                                   End Sub
+        Dim objDrafts As Outlook.MAPIFolder = objSession.objApp.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderDrafts)
+        Dim intDrafts As Integer = objDrafts.Items.Count
         objTimer.Start()
         mInterProcess.subSendMessage("SHOW_EXCEPTION|Email to PDF for Outlook: [APP_VERSION]" & vbNewLine & "Exception Description: disk full")
 
-        Dim objDrafts As Outlook.MAPIFolder = objSession.objApp.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderDrafts)
-        Assert.True(AddinSession.WaitFor(Function() objDrafts.Items.Count > 0, 20))
+        Assert.True(AddinSession.WaitFor(Function() objDrafts.Items.Count > intDrafts, 20))
+        'the draft is shown: closed, so that later jobs take the selection again
+        objSession.objApp.ActiveInspector().Close()
         objTimer.Dispose()
         Assert.Contains("Email to PDF for Outlook: " & mFunctions.fncAppVersion(), strReport)
         Dim objMail As Object = objDrafts.Items(objDrafts.Items.Count)

@@ -145,7 +145,10 @@ Public Class ProcessTests
         Dim strName As String = "Fwd" & Guid.NewGuid().ToString("N")
         Dim strTemp As String = Path.GetTempPath()
         RunProcess(Function() ShownMailAttachments().OrderBy(Function(s) s).SequenceEqual({strName & ".pdf", strName & "_AttachmentsMerged.pdf"}), WriteBody(strDir, "mail", "Mail body"), strTemp & strName, 17, -1, 1, WriteAttachments(strDir))
+        ' an open mail would be the item the add-in's later jobs take instead of the selection
+        AddinSession.Current().objApp.ActiveInspector().Close()
         RunProcess(Function() ShownMailAttachments().OrderBy(Function(s) s).SequenceEqual({strName & "A.pdf", strName & "B.pdf"}), WriteBatch(strDir, Nothing, {"17", WriteBody(strDir, "a", "Mail A"), strTemp & strName & "A", ""}, {"17", WriteBody(strDir, "b", "Mail B"), strTemp & strName & "B", ""}), -1, 0)
+        AddinSession.Current().objApp.ActiveInspector().Close()
     End Sub
 
     <Fact>
