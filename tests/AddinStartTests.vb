@@ -90,6 +90,13 @@ Public Class AddinStartTests
         mInterProcess.subSendMessage("DOC_GENERATED|PDF|/home/user/Report.pdf")
         Assert.True(AddinSession.WaitFor(Function() AddinSession.PopupText().Contains("/home/user/Report.pdf"), 20))
         Assert.Contains("PDF", AddinSession.PopupText())
+        'each message is shown for its own ten seconds, also one that comes near the end of the one before's
+        AddinSession.Pump(9.5)
+        Assert.Contains("Report.pdf", AddinSession.PopupText())
+        mInterProcess.subSendMessage("DOC_GENERATED|PDF|/home/user/Second.pdf")
+        Assert.True(AddinSession.WaitFor(Function() AddinSession.PopupText().Contains("Second.pdf"), 20))
+        AddinSession.Pump(1)
+        Assert.Contains("Second.pdf", AddinSession.PopupText())
     End Sub
 
     <Fact>

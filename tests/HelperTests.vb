@@ -70,6 +70,8 @@ Public Class HelperTests
 
     <Fact>
     Public Sub SaveAttachmentsToFolder_SavesEachAttachmentOfTheMail()
+        'the settings it reads are loaded at the add-in's start
+        AddinSession.Current()
         Dim strMailbox As String = TestFiles.NewFolder()
         TestFiles.WriteMail(Path.Combine(strMailbox, "Inbox"), "mail1", "Report", "<html><body>See the files.</body></html>", "notes.txt", "data.csv")
         Dim objApp As New Microsoft.Office.Interop.Outlook.Application(strMailbox)

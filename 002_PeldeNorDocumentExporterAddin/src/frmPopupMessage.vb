@@ -19,6 +19,8 @@ Public Class frmPopupMessage
 30:         Me.lblTitle.Text = strTitle
 40:         Me.Show()
             System.Media.SystemSounds.Beep.Play()
+            'a new message gets its own time: the running timer of the one before starts again
+45:         Me.timerPopup.Enabled = False
 50:         Me.timerPopup.Enabled = True
 60:         Exit Sub
 ' Erl reports the numbered line that failed, so keep the line labels on every statement.
