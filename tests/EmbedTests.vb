@@ -34,15 +34,19 @@ Public Class EmbedTests
     <Fact>
     Public Sub Mail_GetsThePDFVersionsOfItsAttachments_InEachModeAndIsFlagged()
         Dim objSession As AddinSession = AddinSession.Current()
-        Dim arrItems As String() = OpenMailsToEmbed(objSession, "Embed", 3)
+        Dim arrItems As String() = OpenMailsToEmbed(objSession, "Embed", 4)
+        ' the fourth mail's only attachment is a PDF
+        File.Delete(Path.Combine(arrItems(3) & ".attachments", "notes.txt"))
+        File.Delete(Path.Combine(arrItems(3) & ".attachments", "chart.png"))
         Dim intFlag As Integer = mGlobal.objGlobalSettings.intStickyMailFlag
         Try
             mGlobal.objGlobalSettings.intStickyMailFlag = mGlobal.enFlag.COMPLETED
             For Each objCase In {New With {.Item = 1, .Button = "cmdStickyPDFRibbon_Individual", .Added = "chart_Converted.pdf notes_Converted.pdf"},
                                  New With {.Item = 2, .Button = "cmdStickyPDFRibbon_MergedAttachments", .Added = "All_Attachments(3).pdf"},
-                                 New With {.Item = 3, .Button = "cmdStickyPDFRibbon_MergedEmailAttachments", .Added = "All_Attachments_and_Email(3).pdf"}}
+                                 New With {.Item = 3, .Button = "cmdStickyPDFRibbon_MergedEmailAttachments", .Added = "All_Attachments_and_Email(3).pdf"},
+                                 New With {.Item = 4, .Button = "cmdStickyPDFRibbon_MergedAttachments", .Added = "All_Attachments(1).pdf"}}
                 objSession.SelectItems(objCase.Item)
-                ClickAndWait(objSession, objCase.Button, Function() Attachments(arrItems(objCase.Item - 1)).Length > 3 AndAlso AddinSession.PopupText() = mLanguages.LANG_PDF_VERSION_EMBEDED_SUCCESS)
+                ClickAndWait(objSession, objCase.Button, Function() Attachments(arrItems(objCase.Item - 1)).Except({"chart.png", "notes.txt", "report.pdf"}).Any() AndAlso AddinSession.PopupText() = mLanguages.LANG_PDF_VERSION_EMBEDED_SUCCESS)
                 Assert.Equal(objCase.Added, String.Join(" ", Attachments(arrItems(objCase.Item - 1)).Except({"chart.png", "notes.txt", "report.pdf"})))
                 Assert.Contains("FlagStatus: 1", File.ReadAllText(arrItems(objCase.Item - 1)))
             Next

@@ -121,6 +121,8 @@ Public Class ExportTests
         objSession.SelectItems(2)
         objMail = ForwardedMail(objSession, "cmdForwardPDF")
         Assert.Equal({"Mail 2 of Fwd.pdf"}, CType(objMail.Attachments, IEnumerable).Cast(Of Object).Select(Function(a) CStr(a.FileName)))
+        ' the forwarded document lies in the temp folder: no popup for it
+        Assert.Equal("", AddinSession.PopupText())
     End Sub
 
     <Fact>

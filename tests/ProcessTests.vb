@@ -58,7 +58,7 @@ Public Class ProcessTests
     ''' <summary>
     ''' A new attachments folder in strFolder (one per run: the Excel route deletes its source, as
     ''' the add-in's attachments are temporary copies) of one file per route: Word (.txt), Excel
-    ''' (.csv), PowerPoint (.pptx), image (.png), three-frame TIFF and a PDF of two blank pages.
+    ''' (.csv), PowerPoint (.pptx), image (.png), twelve-frame TIFF and a PDF of two blank pages.
     ''' </summary>
     Private Shared Function WriteAttachments(ByVal strFolder As String) As String
         Dim strAttachments As String = Path.Combine(strFolder, Guid.NewGuid().ToString("N"))
@@ -72,7 +72,7 @@ Public Class ProcessTests
         Using objImage As New Bitmap(60, 40)
             objImage.Save(Path.Combine(strAttachments, "pic.png"), Imaging.ImageFormat.Png)
         End Using
-        TestFiles.WriteTiff(Path.Combine(strAttachments, "scan.tif"), 3)
+        TestFiles.WriteTiff(Path.Combine(strAttachments, "scan.tif"), 12)
         WritePdf(Path.Combine(strAttachments, "doc.pdf"), 2)
         Return strAttachments
     End Function
@@ -131,7 +131,8 @@ Public Class ProcessTests
         ' Merged attachments: all their pages in one file, the mail's PDF apart.
         Dim arrMerged As String() = PageTexts(Path.Combine(arrOut(1), "Mail_AttachmentsMerged.pdf"))
         Assert.Equal(arrSeparate.Length, arrMerged.Length)
-        Assert.Contains(arrMerged, Function(s) s.Contains("scan.tif") And s.Contains("3 Frames"))
+        Dim strScan As String = arrMerged.Single(Function(s) s.Contains("scan.tif") And s.Contains("12 Frames"))
+        Assert.Equal(Enumerable.Range(0, 12), Enumerable.Range(0, 12).OrderBy(Function(i) strScan.IndexOf("(" & i & ".TIF)")))
         Assert.DoesNotContain(arrMerged, Function(s) s.Contains("Mail body"))
         ' Merged into the mail: the mail's page first, then the attachments'.
         Dim arrAll As String() = PageTexts(Path.Combine(arrOut(2), "Mail.pdf"))

@@ -15,7 +15,7 @@ Public Module TestFiles
 
     ''' <summary>
     ''' An uncompressed RGB TIFF of intFrames pages of 40 x 30 pixels, written byte by byte; the red
-    ''' value of page N is 60 * N + 40.
+    ''' value of page N is (60 * N + 40) Mod 256.
     ''' </summary>
     Public Sub WriteTiff(ByVal strPath As String, ByVal intFrames As Integer)
         Const intWidth As Integer = 40, intHeight As Integer = 30, intSize As Integer = intWidth * intHeight * 3
@@ -40,7 +40,7 @@ Public Module TestFiles
                 objWriter.Write(If(intFrame = intFrames - 1, 0, intPixels + intSize))
                 objWriter.Write(New Short() {8, 8, 8}.SelectMany(Function(i) BitConverter.GetBytes(i)).ToArray())
                 For intPixel As Integer = 1 To intWidth * intHeight
-                    objWriter.Write(New Byte() {CByte(60 * intFrame + 40), 100, 200})
+                    objWriter.Write(New Byte() {CByte((60 * intFrame + 40) Mod 256), 100, 200})
                 Next
             Next
         End Using

@@ -736,8 +736,8 @@ ErrHandler:
     ''' <summary>
     ''' Splits the frames into a GUID-named temp folder and puts one paragraph per frame on a single
     ''' HTML page. For example, a three-frame "scan.tif" gets the heading "scan.tif (3 Frames)"
-    ''' followed by three images. The frame count is the number of files in that folder, and page
-    ''' order follows the order GetFiles returns, which is not sorted. If the split fails or gives
+    ''' followed by three images. The frame count is the number of files in that folder, and the
+    ''' frames follow their numbers 0, 1, 2… as the split names them. If the split fails or gives
     ''' no files, Nothing is returned and the caller falls back to the single-image page.
     ''' </summary>
     Public Function SaveMultiTIFFToPdf(ByVal strImagePath As String, ByVal strOutputFile As String, ByVal wdSaveFormat As Integer) As String
@@ -776,7 +776,7 @@ ErrHandler:
                 Dim strImage As String
                 Dim objFileInfo As FileInfo
 
-260:            For Each objFileInfo In objFolder.GetFiles
+260:            For Each objFileInfo In objFolder.GetFiles.OrderBy(Function(objFile) CInt(Path.GetFileNameWithoutExtension(objFile.Name)))
 270:                strFilePath = objFileInfo.FullName
 
 280:                strImage = objFileInfo.Name
@@ -1382,6 +1382,7 @@ ErrHandler:
 800:        If lngTotalPDF <= 1 Then
 810:            If intChosenPDFStickyFile = enPDFExportMode.LINK_BODY_MERGE_PDF Then
 820:                On Error Resume Next
+                    strTempPDFFiles = Replace(strTempPDFFiles, ".PASSWORD", "")
 830:                My.Computer.FileSystem.CopyFile(strTempPDFFiles, strMergedPDF, True)
 840:                Err.Clear()
 850:                strTempPDFFiles = ""

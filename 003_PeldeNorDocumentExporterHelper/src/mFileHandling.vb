@@ -18,10 +18,11 @@ Public Module mFileHandling
     End Function
 
     ''' <summary>
-    ''' The user's temp folder.
+    ''' The user's temp folder, ending in "\" as the paths built on it do ("/tmp\" under Mono), so
+    ''' that a path in it holds this text.
     ''' </summary>
     Public Function fncGetTempPath() As String
-        Return System.IO.Path.GetTempPath()
+        Return fncClearEndSlash(System.IO.Path.GetTempPath()) & "\"
     End Function
 
     ''' <summary>
@@ -29,7 +30,7 @@ Public Module mFileHandling
     ''' fncGetTempPath, so the add-in and the Process find each other's files.
     ''' </summary>
     Public Function GetWindowsTempFolder() As String
-        Return System.IO.Path.GetTempPath()
+        Return fncGetTempPath()
     End Function
 
     Public Function GenerateGUID() As String
