@@ -85,6 +85,28 @@ Public Class AddinStartTests
     End Sub
 
     <Fact>
+    Public Sub Outlook2007_ShowsTheToolbar_WhoseHTMLButtonExportsTheSelectedMail()
+        Dim objSession As AddinSession = AddinSession.Current()
+        Dim objToolbar As ADXOlExplorerCommandBar = CType(objSession.Control("objExplorerToolbar"), ADXOlExplorerCommandBar)
+        Dim strFile As String = Path.Combine(TestFiles.NewFolder(), "Toolbar2007.htm")
+        Try
+            'the version read as at the add-in's start, and the bar as Outlook 2007 creates it: shown
+            Environment.SetEnvironmentVariable("OUTLOOK_STUB_VERSION", "12")
+            mOutlookCode.OutlookVersion2(objSession.objModule.OutlookApp)
+            objToolbar.Visible = True
+            ExportTests.OpenMails(objSession, "Toolbar", 1)
+            Assert.True(objToolbar.Visible)
+            ExportTests.ClickAndWait(objSession, "cmdHTML", Function() AddinSession.PopupText().Contains("Toolbar2007"), strFile)
+            Assert.Contains("Body text 1", File.ReadAllText(strFile))
+        Finally
+            Environment.SetEnvironmentVariable("OUTLOOK_STUB_VERSION", Nothing)
+            mOutlookCode.OutlookVersion2(objSession.objModule.OutlookApp)
+            objSession.Events.RaiseExplorerFolderSwitch(objSession.objExplorer)
+        End Try
+        Assert.False(objToolbar.Visible)
+    End Sub
+
+    <Fact>
     Public Sub Pipe_DocumentMessageShowsThePopup()
         AddinSession.Current()
         mInterProcess.subSendMessage("DOC_GENERATED|PDF|/home/user/Report.pdf")

@@ -74,8 +74,7 @@ Public Class ExportTests
                                          ({"cmdExportRibbonPDF_MergedEmailAttachments", "All.pdf"}),
                                          ({"cmdExportRibbonXPS_multi", "Single.xps"}), ({"cmdExportRibbonDOCX_multi", "Single.docx"}),
                                          ({"cmdExportRibbonDOC_multi", "Single.doc"}), ({"cmdExportRibbonMHT_multi", "Single.mht"}),
-                                         ({"cmdExportRibbonRTF_multi", "Single.rtf"}), ({"cmdExportRibbonODT_multi", "Single.odt"}),
-                                         ({"cmdHTML", "Single.htm"})}
+                                         ({"cmdExportRibbonRTF_multi", "Single.rtf"}), ({"cmdExportRibbonODT_multi", "Single.odt"})}
             ClickAndWait(objSession, arrCase(0), Function() AddinSession.PopupText().Contains(Path.GetFileNameWithoutExtension(arrCase(1))), Path.Combine(strOut, arrCase(1)))
             Assert.All(arrCase.Skip(1), Sub(strFile) Assert.True(File.Exists(Path.Combine(strOut, strFile)), strFile))
         Next

@@ -21,7 +21,8 @@
 ' across processes. `New Application()` opens the mailbox opened last in this process (sharing its
 ' explorers and inspectors) or else the folder named by the environment variable OUTLOOK_STUB_MAILBOX.
 ' NameSpace.PickFolder shows a small folder list; OUTLOOK_STUB_PICKFOLDER (a folder path such as
-' "Inbox/Reports") answers it without a window. Item.Display opens an inspector on the item, shows a
+' "Inbox/Reports") answers it without a window. Version is 16, or the major version in
+' OUTLOOK_STUB_VERSION ("12" for Outlook 2007). Item.Display opens an inspector on the item, shows a
 ' plain window (To, Subject, body, attachment names) and writes the same lines to standard output.
 Imports System.IO
 
@@ -71,7 +72,7 @@ Namespace Microsoft.Office.Interop.Outlook
 
         Public ReadOnly Property Version As String
             Get
-                Return "16.0.0.0"
+                Return If(Environment.GetEnvironmentVariable("OUTLOOK_STUB_VERSION"), "16") & ".0.0.0"
             End Get
         End Property
 
