@@ -38,6 +38,7 @@ Public Class EmbedTests
         ' the fourth mail's only attachment is a PDF
         File.Delete(Path.Combine(arrItems(3) & ".attachments", "notes.txt"))
         File.Delete(Path.Combine(arrItems(3) & ".attachments", "chart.png"))
+        Dim fncAdded As Func(Of Integer, String()) = Function(intItem) Attachments(arrItems(intItem - 1)).Except({"chart.png", "notes.txt", "report.pdf"}).ToArray()
         Dim intFlag As Integer = mGlobal.objGlobalSettings.intStickyMailFlag
         Try
             mGlobal.objGlobalSettings.intStickyMailFlag = mGlobal.enFlag.COMPLETED
@@ -46,8 +47,8 @@ Public Class EmbedTests
                                  New With {.Item = 3, .Button = "cmdStickyPDFRibbon_MergedEmailAttachments", .Added = "All_Attachments_and_Email(3).pdf"},
                                  New With {.Item = 4, .Button = "cmdStickyPDFRibbon_MergedAttachments", .Added = "All_Attachments(1).pdf"}}
                 objSession.SelectItems(objCase.Item)
-                ClickAndWait(objSession, objCase.Button, Function() Attachments(arrItems(objCase.Item - 1)).Except({"chart.png", "notes.txt", "report.pdf"}).Any() AndAlso AddinSession.PopupText() = mLanguages.LANG_PDF_VERSION_EMBEDED_SUCCESS)
-                Assert.Equal(objCase.Added, String.Join(" ", Attachments(arrItems(objCase.Item - 1)).Except({"chart.png", "notes.txt", "report.pdf"})))
+                ClickAndWait(objSession, objCase.Button, Function() fncAdded(objCase.Item).Any() AndAlso AddinSession.PopupText() = mLanguages.LANG_PDF_VERSION_EMBEDED_SUCCESS)
+                Assert.Equal(objCase.Added, String.Join(" ", fncAdded(objCase.Item)))
                 Assert.Contains("FlagStatus: 1", File.ReadAllText(arrItems(objCase.Item - 1)))
             Next
         Finally
