@@ -5,7 +5,7 @@ Public Class fAbout
         LabelVersion.Text = "Build " + fncAppVersion()
         Me.Text = LANG_ABOUT
         LabelProductName.Text = My.Application.Info.ProductName
-        LabelVersion.Text = String.Format("Version {0}", My.Application.Info.Version.ToString)
+        LabelVersion.Text = String.Format("Version {0} ({1})", My.Application.Info.Version.ToString, LabelVersion.Text)
         LabelCopyright.Text = My.Application.Info.Copyright
         TextBoxDescription.Text = My.Application.Info.Description
         ' Registration lines only show outside domain deploy mode.
