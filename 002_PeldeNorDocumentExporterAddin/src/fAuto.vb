@@ -354,6 +354,14 @@ L0:
 60:     Dim strMailbox As String = PickExchangeMailboxUser(LANG_SELECT_A_MAILBOX, False)
 70:     If strMailbox <> "" Then
 80:         Call ResetFields()
+            On Error Resume Next
+            Dim objMailboxFolder As Outlook.MAPIFolder = mOutlookCode.funcFolderFromPath(strMailbox, False)
+            Err.Clear()
+            On Error GoTo L0
+            If Not objMailboxFolder Is Nothing Then
+                Call LoadDynamicNamesDropDowns(objMailboxFolder)
+            End If
+            objMailboxFolder = Nothing
 90:         Me.txtSelectedFolder.Text = strMailbox
 100:        Me.txtSelectedFolder.Tag = "mailbox"
 110:        Call subResize(True)
