@@ -467,6 +467,7 @@ L0:
         cmdCancel.Visible = True
 
 470:
+        blnStopProcessing = False
 
 480:
 
@@ -476,6 +477,7 @@ L0:
 
 510:
         subEnableControls(False)
+        cmdCancel.Enabled = True
 
 520:
 
@@ -630,6 +632,7 @@ L0:
                 System.Windows.Forms.Application.DoEvents()
 
 1020:
+                o = Nothing
                 On Error Resume Next
 
 1030:
@@ -653,10 +656,11 @@ L0:
                         strFilePathExtension = fncClearEndSlash(strDestinationFolder) + "\" + GetValidWindowsFileName(strFileName)
 1100:
                         ' A name that makes the full path longer than 255 characters loses four
-                        ' characters once. A 258-character path becomes 254.
+                        ' characters, or every character beyond 255 if that is more. A
+                        ' 258-character path becomes 254.
                         If Len(strFilePathExtension) > 255 Then
 1110:
-                            strFileName = Strings.Left(strFileName, Len(strFileName) - 4)
+                            strFileName = Strings.Left(strFileName, Math.Max(0, Len(strFileName) - Math.Max(4, Len(strFilePathExtension) - 255)))
 1120:
                             strFilePathExtension = fncClearEndSlash(strDestinationFolder) + "\" + GetValidWindowsFileName(strFileName)
 1130:
@@ -852,6 +856,15 @@ L0:
 L5:
 1790:
         subGlobalErrorHandler(Err().Description, Err().Number, Erl(), "fBatchExport.cmdProcess_Click")
+        On Error Resume Next
+        Cursor = Cursors.Default
+        subEnableControls(True)
+        pb.Visible = False
+        cmdProcess.Visible = True
+        If intOutlookVersion > 14 Then
+            ReleaseCOM(objExplorer)
+        End If
+        objExplorer = Nothing
 
     End Sub
 
@@ -903,6 +916,10 @@ L5:
     End Sub
 
     Private Sub cmdCancel_Click(sender As Object, e As System.EventArgs) Handles cmdCancel.Click
-        Me.Close()
+        If cmdProcess.Visible = False Then
+            blnStopProcessing = True
+        Else
+            Me.Close()
+        End If
     End Sub
 End Class
