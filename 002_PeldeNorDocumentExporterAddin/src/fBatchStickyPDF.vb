@@ -35,7 +35,7 @@ Public Class fBatchStickyPDF
 90:     If Not olItems Is Nothing Then
 100:        On Error Resume Next
 110:        olFolder = olExplorer.CurrentFolder
-120:        If olFolder Is Nothing Then Return
+120:        If olFolder Is Nothing Then GoTo 280
 130:        Dim strOutlookStoreID As String = olFolder.StoreID
 140:        Err.Clear()
 150:        If strOutlookStoreID <> "" Then
