@@ -104,6 +104,8 @@ Public Class fProcessAllItems
 330:    Exit Sub
 ' After an error, Me.Close is skipped, so the form stays open.
 L1:
+        Me.Cursor = Cursors.Default
+        Me.cmdProceed.Enabled = True
 340:    subGlobalErrorHandler(Err.Description, Err.Number, Erl, "fProcessAllItems.Automatic_Export_StickyPDF")
 
     End Sub
@@ -179,6 +181,7 @@ L1:
         ' This is never assigned here, so the converter always gets "0" after the pipe; CInt(True)
         ' would give "-1".
         Dim blnVerbose As Boolean
+        Dim blnFailed As Boolean
 10:     On Error GoTo L2
 
 20:     If objFolderSetting.blnSinglePDF <> 0 Then
@@ -188,6 +191,7 @@ L1:
             On Error Resume Next
 50:         pb.Visible = True
             Err.Clear()
+            On Error GoTo L2
 60:         Me.cmdProceed.Enabled = False
 70:         lblWarning.Text = LANG_PLEASE_WAIT_PROCESSING
 
@@ -302,6 +306,7 @@ L1:
 650:        xDoc.Save(strManifest)
 
 660:        Err.Clear()
+            On Error GoTo L2
 
 670:        If My.Computer.FileSystem.FileExists(strManifest) = True Then
 680:            subExecute("PeldeNor.DocumentExporterProcess", GetFriendlyCommandParameterString(strManifest) & "|" & CStr(CInt(blnVerbose)), "")
@@ -314,7 +319,7 @@ Done:
 720:    xRoot = Nothing
 730:    xSubNode = Nothing
 740:    xNode = Nothing
-750:    lblWarning.Text = LANG_SUCCESS_PROCESS
+750:    If blnFailed Then lblWarning.Text = "" Else lblWarning.Text = LANG_SUCCESS_PROCESS
 
 760:    Me.Cursor = Cursors.Default
 
@@ -329,6 +334,7 @@ Done:
 ' The cursor is reset before the error is reported, and control then returns to Done for the rest
 ' of the cleanup.
 L2:
+        blnFailed = True
 820:    Me.Cursor = Cursors.Default
 830:    subGlobalErrorHandler(Err.Description, Err.Number, Erl, "fBatchExport.cmdProcess_Click")
 840:    GoTo Done
