@@ -493,6 +493,7 @@ L0:
 1000:      On Error Resume Next
 1010:      mGlobal.objGlobalSettings.AppliedLanguage = Me.cboLangs.Text
 1020:      Err.Clear()
+1025:      On Error GoTo L0
 
 1030:      mGlobal.objGlobalSettings.WriteSettings()
 1040:      Me.Close()
