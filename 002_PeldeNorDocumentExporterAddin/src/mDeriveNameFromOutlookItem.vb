@@ -40,9 +40,9 @@ Public Module mDeriveNameFromOutlookItem
                 ElseIf strFieldName = "ReceivedOnBehalfOfName" Then
                     strValue = objSafeItem.ReceivedOnBehalfOfName
                 ElseIf strFieldName = "Recipients" Then
-                    ' Recipients is answered with "" and True, so the object model is never asked
-                    ' for it. Whenever a safe item exists, this field adds nothing to the name.
-                    strValue = ""
+                    ' Recipients is answered from the safe item with its recipient names joined by
+                    ' "; ", so the object model is never asked for it.
+                    strValue = GetRecipientNames(objSafeItem.Recipients)
                 ElseIf strFieldName = "ReplyRecipientNames" Then            'ReplyRecipientNames
                     strValue = objSafeItem.ReplyRecipientNames
                 ElseIf strFieldName = "BCC" Then                  'BCC
@@ -245,12 +245,12 @@ Public Module mDeriveNameFromOutlookItem
                 End If
             Case "SentOn"
                 ' SentOn switches to Resume Next too, and Err is cleared so nothing reaches the
-                ' handler. A failed read leaves DateRet at Date.MinValue for the formatting that
+                ' handler. A failed read sets DateRet to the current time for the formatting that
                 ' follows.
                 On Error Resume Next
                 DateRet = objOutlookItem.SentOn
                 If Err.Number <> 0 Then
-                    objRet = Now()
+                    DateRet = Now()
                 End If
                 Err.Clear()
                 If mGlobal.objGlobalSettings.DateFormatToUse <> "" Then
@@ -317,6 +317,8 @@ Public Module mDeriveNameFromOutlookItem
                 objRet = mOutlookCode.GetEnumString(LCase("Importance"), objOutlookItem.Importance)
             Case "IsRecurring"
                 objRet = objOutlookItem.IsRecurring
+            Case "RecurrenceState"
+                objRet = objOutlookItem.RecurrenceState
             Case "Location"
                 objRet = objOutlookItem.Location
             Case "MeetingStatus"
@@ -347,6 +349,8 @@ Public Module mDeriveNameFromOutlookItem
                 objRet = objOutlookItem.RequiredAttendees
             Case "Resources"
                 objRet = objOutlookItem.Resources
+            Case "Recipients"
+                objRet = GetRecipientNames(objOutlookItem.Recipients)
             Case "ResponseRequested"
                 objRet = objOutlookItem.ResponseRequested
             Case "ResponseStatus"
@@ -376,6 +380,10 @@ Public Module mDeriveNameFromOutlookItem
                 objRet = objOutlookItem.Owner
             Case "Ownership"
                 objRet = mOutlookCode.GetEnumString(LCase("Ownership"), objOutlookItem.Ownership)
+            Case "PercentComplete"
+                objRet = objOutlookItem.PercentComplete
+            Case "ResponseState"
+                objRet = objOutlookItem.ResponseState
             Case "Role"
                 objRet = objOutlookItem.Role
             Case "SchedulePlusPriority"
@@ -951,6 +959,19 @@ L_ErrorHandler:
         GetSeparatorSymbol = strSeparatorSymbol
 
         Exit Function
+    End Function
+
+    ''' <summary>
+    ''' The names of the recipients, joined by "; " as Outlook joins its attendee fields.
+    ''' </summary>
+    Private Function GetRecipientNames(ByVal objRecipients As Object) As String
+        Dim strNames As String = ""
+        Dim i As Integer
+        For i = 1 To objRecipients.Count
+            If strNames <> "" Then strNames &= "; "
+            strNames &= objRecipients.Item(i).Name
+        Next
+        Return strNames
     End Function
 
 End Module

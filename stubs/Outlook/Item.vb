@@ -552,6 +552,7 @@ Namespace Microsoft.Office.Interop.Outlook
         Public Property Status As Integer
         Public Property Complete As Boolean
         Public Property PercentComplete As Integer
+        Public Property ResponseState As Integer
         Public Property Owner As String = ""
         Public Property Ownership As Integer
         Public Property Delegator As String = ""
