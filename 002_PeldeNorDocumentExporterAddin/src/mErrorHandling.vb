@@ -14,6 +14,7 @@ Public Module mErrorHandling
 	''' never raises a second one.
 	''' </summary>
 	Public Sub subGlobalErrorHandler(ByVal strErrorDescription As String, ByVal intErrorNumber As Long, ByVal intErrorLine As Integer, ByVal strSubRoutine As String)
+		Dim strErrSource As String = Err.Source
 2:		On Error GoTo L1
 3:		Err.Clear()
 		Dim strError As String
@@ -21,7 +22,7 @@ Public Module mErrorHandling
 8:		strError = strError & "In Outlook version: " & OutlookVersion() & vbCrLf
 9:		strError = strError & "At Line: " & intErrorLine & vbCrLf
 10:		strError = strError & "In Function: " & strSubRoutine & vbCrLf
-11:		strError = strError & "Source: " & Err.Source & vbCrLf
+11:		strError = strError & "Source: " & strErrSource & vbCrLf
 12:		strError = strError & "Exception Number: " & intErrorNumber & vbCrLf
 13:		strError = strError & "Exception Description: " & strErrorDescription & vbCrLf
 		'Append OS info
@@ -74,6 +75,7 @@ L1:
 2:		On Error Resume Next
 3:		subGetOutlook(Outlook.OlDefaultFolders.olFolderInbox)
 		Dim objMaiItem As Object
+		Dim lngSaveError As Long = 0
 4:		If oua IsNot Nothing Then
 5:			objMaiItem = oua.CreateItem(Outlook.OlItemType.olMailItem)
 6:			With objMaiItem
@@ -83,10 +85,11 @@ L1:
 10:				On Error Resume Next
 11:				.Save()
 12:				.Display()
+				lngSaveError = Err.Number
 13:				Err.Clear()
 			End With
 15:			objMaiItem = Nothing
-16:			If Err.Number <> 0 Then MsgBox("Failed to send error email using Outlook", MsgBoxStyle.Critical, "Email to PDF for Outlook")
+16:			If lngSaveError <> 0 Then MsgBox("Failed to send error email using Outlook", MsgBoxStyle.Critical, "Email to PDF for Outlook")
 		End If
 20:		objMaiItem = Nothing
 	End Sub
