@@ -514,6 +514,7 @@ L0:
 30:         On Error Resume Next
 40:         ouiOriginalMail = ounCurrNameSpace.GetItemFromID(EmailEntryID, EmailStoreID)
 50:         Err.Clear()
+            On Error GoTo L1
             '-----------------------------------------------------------------------------------
 
 60:         If ouiOriginalMail IsNot Nothing Then
@@ -532,6 +533,7 @@ L0:
 140:                    On Error Resume Next
 150:                    My.Computer.FileSystem.DeleteFile(FName)
 160:                    Err.Clear()
+                        On Error GoTo L1
 170:
                     End If
 180:
