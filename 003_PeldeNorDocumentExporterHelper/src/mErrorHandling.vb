@@ -7,6 +7,7 @@ Public Module mErrorHandling
     ''' prefix.
     ''' </summary>
     Public Sub subGlobalErrorHandler(ByVal strErrorDescription As String, ByVal intErrorNumber As Long, ByVal intErrorLine As Integer, ByVal strSubRoutine As String)
+        Dim strErrSource As String = Err.Source
 20:     On Error GoTo lblErrorHandler
 30:     Err.Clear()
         Dim strMsg As String
@@ -14,7 +15,7 @@ Public Module mErrorHandling
 50:     strMsg = strMsg & "In Outlook version: [OUTLOOK_VERSION]" & vbNewLine
 60:     strMsg = strMsg & "At Line: " & CStr(intErrorLine) & vbNewLine
 70:     strMsg = strMsg & "In Function: " & strSubRoutine & vbNewLine
-80:     strMsg = strMsg & "Source: " & Err.Source & vbNewLine
+80:     strMsg = strMsg & "Source: " & strErrSource & vbNewLine
 90:     strMsg = strMsg & "Exception Number: " & CStr(intErrorNumber) & vbNewLine
 100:    strMsg = strMsg & "Exception Description: " & strErrorDescription & vbNewLine
 110:    strMsg = strMsg & "OS:" & My.Computer.Info.OSVersion & " (" & My.Computer.Info.OSPlatform & ")" & vbNewLine
