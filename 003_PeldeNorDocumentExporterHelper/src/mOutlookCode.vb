@@ -174,13 +174,13 @@ Public Module mOutlookCode
             End Select
         End If
 
-        Return ouvRetVal
 
         ChangePropertiesExitRoutine:
         ReleaseCOM(outProperties)
         ReleaseCOM(outFound)
         outFound = Nothing
         outProperties = Nothing
+        Return ouvRetVal
         Exit Function
         subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "funcGetUserDefinedFieldValue_FromItem")
     End Function
@@ -314,11 +314,11 @@ Public Module mOutlookCode
             End Select
         End If
 
-        Return ouvRetVal
 
         ChangePropertiesExitRoutine:
         ReleaseCOM(outFound)
         outFound = Nothing
+        Return ouvRetVal
         Exit Function
         subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "GetUserDefinedFieldValue")
     End Function
