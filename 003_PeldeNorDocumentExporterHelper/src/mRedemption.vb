@@ -268,6 +268,7 @@ L2:
     ''' </summary>
     Public Function GetRDOAddressEntryFromSenderMail(ByVal strUserOrEmail As String) As Object
 20:     Dim rdoAEntry As Object = Nothing
+        Dim rdoMatch As Object = Nothing
 40:     Dim rdoAEntries As Object = Nothing
 
 50:     On Error GoTo L2
@@ -293,6 +294,7 @@ L2:
 230:            If rdoAEntries.Count > 0 Then
 240:                For Each rdoAEntry In rdoAEntries
 250:                    If LCase(rdoAEntry.Name) = LCase(strUserOrEmail) Or LCase(rdoAEntry.SMTPAddress) = LCase(strUserOrEmail) Then
+                            rdoMatch = rdoAEntry
 320:                        Exit For
 350:                    End If
 360:                Next rdoAEntry
@@ -301,7 +303,7 @@ L2:
 430:    End If
         rdoAEntries = Nothing
 
-        Return rdoAEntry
+        Return rdoMatch
 440:    Exit Function
 L2:
 450:    subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "GetAddressEntryFromSenderMail")
@@ -426,6 +428,7 @@ L1:
 130:            End If
 140:            If Err.Number <> 0 Then
 150:                blnOK = False
+                    objRdoSession = Nothing
 160:            Else
 170:                blnOK = True
 180:            End If
@@ -843,6 +846,7 @@ L1:
 80:         .AuthKey = REDEMPTIONKEY
 
 90:         .Send()
+            SendEmailDirectly = (Err.Number = 0)
 100:    End With
 
         SafeMsg = Nothing
