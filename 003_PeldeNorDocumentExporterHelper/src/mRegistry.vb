@@ -47,12 +47,18 @@ Public Function WriteToRegistry(ParentKeyHive As RegistryHive, SubKeyName As Str
 26:     On Error Resume Next
 
 27:     If IsDBNull(Value) Then
-            ' From here on errors are skipped: a failed SetValue is cleared and True is still
+            ' From here on errors are skipped: a failed SetValue is cleared and False is
             ' returned. A DBNull value is stored as an empty string.
             Value = ""
         End If
 
 28:     SK.SetValue(ValueName, Value)
+        If Err.Number <> 0 Then
+            SK.Close()
+            Err.Clear()
+            Return False
+        End If
+        SK.Close()
 29:     Err.Clear()
     End If
 
@@ -100,6 +106,7 @@ Public Function ReadFromRegistry(Hive As RegistryHive, Key As String, ValueName 
 
 21: If Not CurrentRegistryKey Is Nothing Then
 22:     RegistryItem = CurrentRegistryKey.GetValue(ValueName)
+        CurrentRegistryKey.Close()
     End If
 
 24: Return RegistryItem
@@ -113,6 +120,7 @@ L0:
     End If
 
 29: Call subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "ReadFromRegistry")
+    If Not CurrentRegistryKey Is Nothing Then CurrentRegistryKey.Close()
 End Function
 
 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -146,6 +154,7 @@ Public Function KeyExists(Hive As RegistryHive, Key As String) As Boolean
     CurrentRegistryKey = CurrentSubKey.OpenSubKey(Key)
 
     If Not CurrentRegistryKey Is Nothing Then
+         CurrentRegistryKey.Close()
          KeyExists = True
     Else
          KeyExists = False
@@ -184,6 +193,7 @@ Public Function DeleteKey(ByVal Hive As RegistryHive, ByVal Key As String) As Bo
     If Not CurrentRegistryKey Is Nothing Then
         ' DeleteSubKey raises when the key still has subkeys, and that exception reaches the
         ' caller.
+        CurrentRegistryKey.Close()
         CurrentSubKey.DeleteSubKey(Key)
 
         ' Reopening the key confirms it is gone. When the key was missing to begin with, the
@@ -191,6 +201,7 @@ Public Function DeleteKey(ByVal Hive As RegistryHive, ByVal Key As String) As Bo
         CurrentRegistryKey = CurrentSubKey.OpenSubKey(Key)
 
         If Not CurrentRegistryKey Is Nothing Then
+            CurrentRegistryKey.Close()
             DeleteKey = False
         Else
             DeleteKey = True
