@@ -25,9 +25,9 @@ Public Function SplitMultiTIFF(pstrInputFilePath As String, pstrOutputPath As St
 
     ' ** NEED TO COMMENT OUT THIS LINE FOR
     ' ** FILES INCLUDING PDFS
-    ' The file is opened as a stream, which also takes "\" separators where System.Drawing's own
-    ' file access does not (Mono's libgdiplus).
-30: objTIFFImage = New Bitmap(New FileStream(pstrInputFilePath, FileMode.Open, FileAccess.Read))
+    ' The file is read into a stream, which also takes "\" separators where System.Drawing's own
+    ' file access does not (Mono's libgdiplus), and leaves the file closed.
+30: objTIFFImage = New Bitmap(New MemoryStream(File.ReadAllBytes(pstrInputFilePath)))
 
     ' ******************************************
     ' ** RETRIEVE THE NUMBER OF FRAMES FROM
@@ -119,7 +119,7 @@ End Function
 Public Function IsTIFFMultiPage(pstrInputFilePath As String) As Boolean
 10: On Error GoTo L0
 
-20: Dim objTIFFImage As Bitmap = New Bitmap(New FileStream(pstrInputFilePath, FileMode.Open, FileAccess.Read))
+20: Dim objTIFFImage As Bitmap = New Bitmap(New MemoryStream(File.ReadAllBytes(pstrInputFilePath)))
 
     '** RETRIEVE THE NUMBER OF FRAMES FROM
     '** THE TIFF
@@ -209,6 +209,7 @@ Private Sub SplitMultiTIFF2(pstrInputFilePath As String, pstrOutputPath As Strin
 
     Next
 
+    objTIFFImage.Dispose()
 240: Exit Sub
 
 L0:
@@ -283,6 +284,7 @@ Private Function GetAllPages(file As String) As List(Of Image)
 90:     result.Add(System.Drawing.Image.FromStream(realStream))
     Next
 
+    img.Dispose()
 110: Return result
 
 ' On error the function returns Nothing rather than the pages read so far.
