@@ -34,6 +34,7 @@ Public Module mWordAutomation
     Const wdOrientPortrait = 0
     Const wdOrientLandscape = 1
     Public objWordApplication As Object
+    Private blnZipExtractFailed As Boolean
 
     Public Const PDF_XPS_ADDON_SETUP_URL As String = "http://www.microsoft.com/downloads/details.aspx?familyid=4D951911-3E7E-4AE6-B059-A2E79ED87041&displaylang=en"
 
@@ -1054,7 +1055,7 @@ PROC_ERR:
 200:
             ' Only a ZIP source is deleted once its contents are out. Extracted MSG and EML files
             ' stay in the folder beside their contents.
-            My.Computer.FileSystem.DeleteFile(strAttachmentPath)
+            If Not blnZipExtractFailed Then My.Computer.FileSystem.DeleteFile(strAttachmentPath)
             Err.Clear()
 210:
         End If
@@ -1436,7 +1437,8 @@ PROC_ERR:
     Public Sub ExtractZipFile(strZipFile As String, strOutputFolder As String, blnEmbedMode As Boolean)
 
 10:
-        ' Any error inside the archive ends extraction without reporting it. Entries already
+        ' Any error inside the archive ends extraction without raising it, and the failure is
+        ' noted so the archive is kept. Entries already
         ' written stay in the folder.
         On Error GoTo PROC_ERR
         Dim strFileName As String = "" 'clear string
@@ -1452,10 +1454,16 @@ PROC_ERR:
                 If strFileName <> "" Then 'to avoid null char error
 60:
                     ' Only the entry's own name is used, so folders inside the archive are
-                    ' flattened. For example, "a/readme.txt" and "b/readme.txt" both land as
+                    ' flattened. For example, "a/readme.txt" and "b/readme.txt" both map to
                     ' "<output>\readme.txt", and with overwrite on the later entry replaces the
                     ' earlier one.
                     strOutPutFile = IO.Path.Combine(strOutputFolder, (strFileName))
+                    If My.Computer.FileSystem.FileExists(strOutPutFile) Then
+                        If Not CBool(objGlobalSettings.intOverwriteAttachments) Then
+                            strFileName = GetFileNameWithoutExtension(strFileName) & "_" & GetRandom(1000, 9999) & GetExtensionNameFromFileName(strFileName)
+                            strOutPutFile = IO.Path.Combine(strOutputFolder, (strFileName))
+                        End If
+                    End If
 
 70:
                     IO.Compression.ZipFileExtensions.ExtractToFile(objZipEntry, strOutPutFile, True)
@@ -1473,8 +1481,10 @@ PROC_ERR:
         End Using
 
 180:
+        blnZipExtractFailed = False
         Exit Sub
 PROC_ERR:
+        blnZipExtractFailed = True
         Err.Clear()
 190:
 200:
