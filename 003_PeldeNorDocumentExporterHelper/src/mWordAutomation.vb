@@ -862,7 +862,8 @@ PROC_ERR:
                                 strAttachmentPath = fncClearEndSlash(strAttachmentFolder) & "\" & strActualAttachmentName
 660:
                                 ' For a path over 255 characters, the last four characters of the
-                                ' name are dropped and the rest passes through
+                                ' name, or every character beyond 255 if that is more, are dropped
+                                ' and the rest passes through
                                 ' GetValidWindowsFileName. For example, "minutes.pdf" becomes
                                 ' "minutes".
                                 If Len(strAttachmentPath) > 255 Then
@@ -871,7 +872,7 @@ PROC_ERR:
 680:
                                     strNewFileName = GetAttachmentFileName(varAttachment.filename)
 690:
-                                    strActualAttachmentName = Left(strNewFileName, Len(strNewFileName) - 4)
+                                    strActualAttachmentName = Left(strNewFileName, Math.Max(0, Len(strNewFileName) - Math.Max(4, Len(strAttachmentPath) - 255)))
 700:
                                     strAttachmentPath = fncClearEndSlash(strAttachmentFolder) & "\" & GetValidWindowsFileName(strActualAttachmentName)
 710:
