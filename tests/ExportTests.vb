@@ -99,6 +99,22 @@ Public Class ExportTests
     End Sub
 
     <Fact>
+    Public Sub AppointmentAndTaskFields_OfferedForNames_GiveTheirValues()
+        Dim objSession As AddinSession = AddinSession.Current()
+        Dim arrItems As New List(Of Object)
+        For Each objCase In {New With {.Folder = Outlook.OlDefaultFolders.olFolderCalendar, .Fields = "To: Bob Example <bob@example.org>; carol@example.org" & vbCrLf & "IsRecurring: True"},
+                             New With {.Folder = Outlook.OlDefaultFolders.olFolderTasks, .Fields = "PercentComplete: 50" & vbCrLf & "ResponseState: 2"}}
+            Dim objFolder As Outlook.MAPIFolder = objSession.objApp.Session.GetDefaultFolder(objCase.Folder)
+            File.WriteAllText(Path.Combine(objSession.strMailbox, objFolder.Name, "Named.txt"), "Subject: Named" & vbCrLf & objCase.Fields & vbCrLf & vbCrLf & "Details")
+            arrItems.Add(objFolder.Items.Cast(Of Object).First(Function(o) o.Subject = "Named"))
+        Next
+        Assert.Equal("Bob Example; carol@example.org", mDeriveNameFromOutlookItem.GetValueFromItem(arrItems(0), "Recipients"))
+        Assert.Equal(CStr(CInt(Outlook.OlRecurrenceState.olApptMaster)), mDeriveNameFromOutlookItem.GetValueFromItem(arrItems(0), "RecurrenceState"))
+        Assert.Equal("50", mDeriveNameFromOutlookItem.GetValueFromItem(arrItems(1), "PercentComplete"))
+        Assert.Equal("2", mDeriveNameFromOutlookItem.GetValueFromItem(arrItems(1), "ResponseState"))
+    End Sub
+
+    <Fact>
     Public Sub ThreeMails_AreMergedIntoOneDocument()
         Dim objSession As AddinSession = AddinSession.Current()
         Dim strOut As String = TestFiles.NewFolder()

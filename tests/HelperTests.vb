@@ -73,7 +73,14 @@ Public Class HelperTests
         'the settings it reads are loaded at the add-in's start
         AddinSession.Current()
         Dim strMailbox As String = TestFiles.NewFolder()
-        TestFiles.WriteMail(Path.Combine(strMailbox, "Inbox"), "mail1", "Report", "<html><body>See the files.</body></html>", "notes.txt", "data.csv")
+        Dim strItem As String = TestFiles.WriteMail(Path.Combine(strMailbox, "Inbox"), "mail1", "Report", "<html><body>See the files.</body></html>", "notes.txt", "data.csv", "zipped.zip", "broken.zip")
+        'an archive holding a second notes.txt, and one that is no archive
+        File.Delete(Path.Combine(strItem & ".attachments", "zipped.zip"))
+        Using objZip As IO.Compression.ZipArchive = IO.Compression.ZipFile.Open(Path.Combine(strItem & ".attachments", "zipped.zip"), IO.Compression.ZipArchiveMode.Create)
+            Using objWriter As New StreamWriter(objZip.CreateEntry("notes.txt").Open())
+                objWriter.Write("Notes from the archive")
+            End Using
+        End Using
         Dim objApp As New Microsoft.Office.Interop.Outlook.Application(strMailbox)
         Dim objMail As Object = objApp.Session.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderInbox).Items(1)
         Dim strOut As String = TestFiles.NewFolder()
@@ -83,6 +90,9 @@ Public Class HelperTests
         Assert.Equal(strOut & "\Report_Attachments", strFolder)
         Assert.Equal("Content of notes.txt", File.ReadAllText(Path.Combine(strOut, "Report_Attachments", "notes.txt")))
         Assert.True(File.Exists(Path.Combine(strOut, "Report_Attachments", "data.csv")))
+        'with overwrite off the archive's notes.txt gets a name of its own; the archive that can't be read is kept
+        Assert.Equal({"Content of notes.txt", "Notes from the archive"}, Directory.GetFiles(Path.Combine(strOut, "Report_Attachments"), "notes*.txt").Select(Function(f) File.ReadAllText(f)).OrderBy(Function(s) s))
+        Assert.Equal({"broken.zip"}, Directory.GetFiles(Path.Combine(strOut, "Report_Attachments"), "*.zip").Select(Function(f) Path.GetFileName(f)))
     End Sub
 
 End Class
