@@ -108,10 +108,10 @@ L0:
 					'Save attachments to temp folder if the PDF format is selected
 70:					Dim strGUID As String = mFileHandling.GenerateGUID()
 80:					Dim strAttachmentSavePath As String = mFileHandling.fncClearEndSlash(mFileHandling.fncGetTempPath())
-90:					Dim blnIncludeInline As Boolean = True
-100:				Dim blnIncludeHidden As Boolean = False
+90:					Dim blnExcludeInline As Boolean = True
+100:				Dim blnExcludeHidden As Boolean = False
 110:				blnDeleteAttachmentFolderIfExists = True
-120:				strAttachmentFolder = mWordAutomation.subSaveAttachmentsToFolder(ouiItem, strAttachmentSavePath, strGUID, blnIncludeInline, blnIncludeHidden, False, blnDeleteAttachmentFolderIfExists, False)
+120:				strAttachmentFolder = mWordAutomation.subSaveAttachmentsToFolder(ouiItem, strAttachmentSavePath, strGUID, blnExcludeInline, blnExcludeHidden, False, blnDeleteAttachmentFolderIfExists, False)
 130:				strAttachmentTempFolder = strAttachmentFolder
 				End If
 				'Start - Pass to Document process
@@ -139,9 +139,9 @@ L0:
 280:						If blnSavePDFInAttachments Then
 290:							Dim strGUID As String = mFileHandling.GetFolderNameFromPath(strDestinationFilePath)
 300:							Dim strAttachmentSavePath As String = mFileHandling.fncClearEndSlash(mWordAutomation.GetParentFolderFromChildFolderPath(strDestinationFilePath))
-310:							Dim blnIncludeInline As Boolean = mGlobal.objGlobalSettings.intExcludeInlineImages <> 0
-320:							Dim blnIncludeHidden As Boolean = mGlobal.objGlobalSettings.intExcludeHiddenAttachments <> 0
-330:							mWordAutomation.subSaveAttachmentsToFolder(ouiItem, strAttachmentSavePath, strGUID, blnIncludeInline, blnIncludeHidden, False, blnDeleteAttachmentFolderIfExists, False)
+310:							Dim blnExcludeInline As Boolean = mGlobal.objGlobalSettings.intExcludeInlineImages <> 0
+320:							Dim blnExcludeHidden As Boolean = mGlobal.objGlobalSettings.intExcludeHiddenAttachments <> 0
+330:							mWordAutomation.subSaveAttachmentsToFolder(ouiItem, strAttachmentSavePath, strGUID, blnExcludeInline, blnExcludeHidden, False, blnDeleteAttachmentFolderIfExists, False)
 							End If
 						End If
 					End If
@@ -173,8 +173,8 @@ L0:
 		' Attachments go to a new GUID-named folder under the temp path, returned through
 		' strDetachedAttachmentFolder.
 		Dim strAttachmentSavePath As String
-		Dim blnIncludeInline As Boolean
-		Dim blnIncludeHidden As Boolean
+		Dim blnExcludeInline As Boolean
+		Dim blnExcludeHidden As Boolean
 
 110:	On Error GoTo L2
 		'Save the item first
@@ -206,9 +206,9 @@ L0:
 330:	If My.Computer.FileSystem.FileExists(strFilePath) Then
 340:		strGUID = mFileHandling.GenerateGUID
 350:		strAttachmentSavePath = mFileHandling.fncClearEndSlash(mFileHandling.fncGetTempPath)
-360:		blnIncludeInline = True
-370:		blnIncludeHidden = False
-390:		strOutputVBWordsPath = mWordAutomation.subSaveAttachmentsToFolder(ouiItem, strAttachmentSavePath, strGUID, blnIncludeInline, blnIncludeHidden, False, False, True)
+360:		blnExcludeInline = True
+370:		blnExcludeHidden = False
+390:		strOutputVBWordsPath = mWordAutomation.subSaveAttachmentsToFolder(ouiItem, strAttachmentSavePath, strGUID, blnExcludeInline, blnExcludeHidden, False, False, True)
 400:		strDetachedAttachmentFolder = strOutputVBWordsPath
 410:		If blnPassToDocumentProcess Then
 				'Send to DocumentProcess
