@@ -707,7 +707,7 @@ PROC_ERR:
 80:
         Dim strAttachmentPath As String
 90:
-        Dim blnDontAdd As Boolean
+        Dim blnAdd As Boolean
 100:
 110:
         Dim strBody As String = ""
@@ -815,9 +815,9 @@ PROC_ERR:
                         On Error GoTo PROC_ERR
 
 480:
-                        ' blnDontAdd = True means the attachment is saved. It starts True for each
+                        ' blnAdd = True means the attachment is saved. It starts True for each
                         ' attachment, and only the inline and hidden rules below set it to False.
-                        blnDontAdd = True
+                        blnAdd = True
 
 490:
                         ' The value read here is searched for as text in the body. An image
@@ -832,7 +832,7 @@ PROC_ERR:
 520:
                                 If blnExcludeInline = True Then
 530:
-                                    blnDontAdd = False
+                                    blnAdd = False
 540:
                                 End If
 550:
@@ -846,14 +846,14 @@ PROC_ERR:
 580:
                             If blnExcludeHidden Then
 590:
-                                blnDontAdd = False
+                                blnAdd = False
 600:
                             End If
 610:
                         End If
 
 620:
-                        If blnDontAdd = True Then
+                        If blnAdd = True Then
 630:
                             strActualAttachmentName = GetAttachmentFileName(varAttachment.filename)
 640:
