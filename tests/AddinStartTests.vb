@@ -5,7 +5,7 @@ Imports PeldeNor.DocumentExporterHelper
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 ''' <summary>
-''' The add-in's start inside the host, its ribbon state and its end of the pipe (issue 4).
+''' The add-in's start inside the host, its ribbon state and its end of the pipe.
 ''' </summary>
 Public Class AddinStartTests
 

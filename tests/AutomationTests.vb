@@ -3,7 +3,7 @@ Imports PeldeNor.DocumentExporterAddin
 Imports PeldeNor.DocumentExporterHelper
 
 ''' <summary>
-''' Automatic export and automatic embedding for monitored folders (issue 7), set up in fAuto and
+''' Automatic export and automatic embedding for monitored folders, set up in fAuto and
 ''' fAutoStickyPDF from the ribbon of the add-in as the host starts it; the modal forms are answered
 ''' by timers. Each test puts the monitored folders back.
 ''' </summary>

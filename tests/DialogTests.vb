@@ -3,7 +3,7 @@ Imports PeldeNor.DocumentExporterAddin
 Imports PeldeNor.DocumentExporterHelper
 
 ''' <summary>
-''' Settings, register, about, help and the vendor links (issue 8), clicked in the add-in as the
+''' Settings, register, about, help and the vendor links, clicked in the add-in as the
 ''' host starts it; the modal forms are answered by DialogAnswer.
 ''' </summary>
 Public Class DialogTests

@@ -5,7 +5,7 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 
 ''' <summary>
 ''' Embedding PDF versions of the attachments into the items, and appending items to an existing
-''' PDF (issue 6), through the add-in's buttons as the host example starts it.
+''' PDF, through the add-in's buttons as the host example starts it.
 ''' </summary>
 Public Class EmbedTests
 

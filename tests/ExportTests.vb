@@ -5,8 +5,8 @@ Imports PeldeNor.DocumentExporterHelper
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 ''' <summary>
-''' Export and forward of the selected items and of the open item, one document each or merged
-''' (issue 5), through the add-in's buttons as the host example starts it.
+''' Export and forward of the selected items and of the open item, one document each or merged,
+''' through the add-in's buttons as the host example starts it.
 ''' </summary>
 Public Class ExportTests
 

@@ -5,7 +5,7 @@ Imports PdfSharp.Pdf.IO
 Imports PeldeNor.DocumentExporterHelper
 
 ''' <summary>
-''' The Process program (issue 3), started as the add-in starts it: PeldeNor.DocumentExporterProcess.exe
+''' The Process program, started as the add-in starts it: PeldeNor.DocumentExporterProcess.exe
 ''' beside the Helper, with a "|" command line whose paths went through GetFriendlyCommandParameterString,
 ''' on inputs made here. Its hand-back reaches the pipe server of the test's add-in session, which shows
 ''' the popup, attaches to the mailbox item or displays a new mail.
