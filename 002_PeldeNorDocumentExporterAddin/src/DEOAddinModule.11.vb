@@ -226,7 +226,7 @@ Partial Public Class DEOAddinModule
     ''' does nothing and shows no message. And evaluates both sides, which is harmless for these
     ''' string comparisons.
     ''' </summary>
-    Private Sub AdxRibbonButton2_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedContextualPDF_Individual.OnClick
+    Private Sub cmdEmbedContextualPDF_Individual_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedContextualPDF_Individual.OnClick
 10:     On Error GoTo L0
 
 
@@ -241,7 +241,7 @@ L0:
 90:     subGlobalErrorHandler(Err.Description, Err.Number, Erl, "Main.AdxRibbonButton2_OnClick")
     End Sub
 
-    Private Sub AdxRibbonButton5_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdExportAttachmentsPDF_Individual.OnClick
+    Private Sub cmdExportAttachmentsPDF_Individual_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdExportAttachmentsPDF_Individual.OnClick
 
         ' Nothing picks the individual PDF mode, matching the _Individual button name. The merged
         ' buttons below pass an explicit mode.
@@ -249,13 +249,13 @@ L0:
 
     End Sub
 
-    Private Sub AdxRibbonButton6_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdExportAttachmentsPDF_MergedAttachments.OnClick
+    Private Sub cmdExportAttachmentsPDF_MergedAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdExportAttachmentsPDF_MergedAttachments.OnClick
 
         subSaveToFile(PeldeNor.DocumentExporterHelper.mGlobal.enExportTypes.enPDF, mGlobal.enPDFExportMode.enMergedAttachment)
 
     End Sub
 
-    Private Sub AdxRibbonButton7_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdExportAttachmentsPDF_MergedEmailAttachments.OnClick
+    Private Sub cmdExportAttachmentsPDF_MergedEmailAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdExportAttachmentsPDF_MergedEmailAttachments.OnClick
 
         subSaveToFile(PeldeNor.DocumentExporterHelper.mGlobal.enExportTypes.enPDF, mGlobal.enPDFExportMode.enMergedEmailAndAttachment)
 
@@ -265,7 +265,7 @@ L0:
     ''' Passes the inline IDs without the non-empty check the contextual embed buttons make, so
     ''' AttachPDFBackToEmail may receive empty strings here.
     ''' </summary>
-    Private Sub AdxRibbonButton8_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedAttachmentsPDF_Individual.OnClick
+    Private Sub cmdEmbedAttachmentsPDF_Individual_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedAttachmentsPDF_Individual.OnClick
 
         AttachPDFBackToEmail(Nothing, strInlineEntryID, strInlineStoreID)
 
@@ -274,7 +274,7 @@ L0:
     ''' <summary>
     ''' Same unchecked inline IDs as the individual button above, with the merged-attachment mode.
     ''' </summary>
-    Private Sub AdxRibbonButton9_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedAttachmentsPDF_MergedAttachments.OnClick
+    Private Sub cmdEmbedAttachmentsPDF_MergedAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedAttachmentsPDF_MergedAttachments.OnClick
 
         AttachPDFBackToEmail(mGlobal.enPDFExportMode.enMergedAttachment, strInlineEntryID, strInlineStoreID)
 
@@ -283,7 +283,7 @@ L0:
     ''' <summary>
     ''' Same unchecked inline IDs, with the merged email-and-attachment mode.
     ''' </summary>
-    Private Sub AdxRibbonButton10_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedAttachmentsPDF_MergedEmailAttachments.OnClick
+    Private Sub cmdEmbedAttachmentsPDF_MergedEmailAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedAttachmentsPDF_MergedEmailAttachments.OnClick
 
         AttachPDFBackToEmail(mGlobal.enPDFExportMode.enMergedEmailAndAttachment, strInlineEntryID, strInlineStoreID)
 
@@ -292,20 +292,20 @@ L0:
     ''' <summary>
     ''' Compose embed buttons pass only the PDF mode. Nothing here selects the individual mode.
     ''' </summary>
-    Private Sub AdxRibbonButton11_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedComposePDF_Individual.OnClick
+    Private Sub cmdEmbedComposePDF_Individual_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedComposePDF_Individual.OnClick
 
         AttachPDFBackToEmail(Nothing)
 
     End Sub
 
 
-    Private Sub AdxRibbonButton12_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedComposePDF_MergedAttachments.OnClick
+    Private Sub cmdEmbedComposePDF_MergedAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedComposePDF_MergedAttachments.OnClick
 
         AttachPDFBackToEmail(mGlobal.enPDFExportMode.enMergedAttachment)
 
     End Sub
 
-    Private Sub AdxRibbonButton13_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedComposePDF_MergedEmailAttachments.OnClick
+    Private Sub cmdEmbedComposePDF_MergedEmailAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdEmbedComposePDF_MergedEmailAttachments.OnClick
 
         AttachPDFBackToEmail(mGlobal.enPDFExportMode.enMergedEmailAndAttachment)
 
@@ -377,7 +377,7 @@ L0:
 
     End Sub
 
-    Private Sub AdxRibbonButton16_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdExportRibbonPDF_MergedEmailAttachments.OnClick
+    Private Sub cmdExportRibbonPDF_MergedEmailAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdExportRibbonPDF_MergedEmailAttachments.OnClick
 
         ExportSelectedItemsSingleMode(PeldeNor.DocumentExporterHelper.mGlobal.enExportTypes.enPDF, mGlobal.enPDFExportMode.enMergedEmailAndAttachment)
 
@@ -409,11 +409,11 @@ L0:
         AttachPDFBackToEmail(Nothing)
     End Sub
 
-    Private Sub cmdStickyPDFRibbon_MergedEmailAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdStickyPDFRibbon_MergedAttachments.OnClick
+    Private Sub cmdStickyPDFRibbon_MergedAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdStickyPDFRibbon_MergedAttachments.OnClick
         AttachPDFBackToEmail(mGlobal.enPDFExportMode.enMergedAttachment)
     End Sub
 
-    Private Sub AdxRibbonButton16_OnClick_1(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdStickyPDFRibbon_MergedEmailAttachments.OnClick
+    Private Sub cmdStickyPDFRibbon_MergedEmailAttachments_OnClick(sender As Object, control As IRibbonControl, pressed As Boolean) Handles cmdStickyPDFRibbon_MergedEmailAttachments.OnClick
         AttachPDFBackToEmail(mGlobal.enPDFExportMode.enMergedEmailAndAttachment)
     End Sub
 

@@ -9,7 +9,7 @@ Partial Public Class DEOAddinModule
     ''' <summary>
     ''' Ribbon entry point for appending the selected items to a PDF that already exists.
     ''' </summary>
-    Private Sub cmdAddToExistingPDFRibbon_OnClick_1(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdAddToExistingPDFRibbon.OnClick
+    Private Sub cmdAddToExistingPDFRibbon_OnClick(ByVal sender As System.Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles cmdAddToExistingPDFRibbon.OnClick
         Call AddItemsToExistingPDF()
     End Sub
 
@@ -17,7 +17,7 @@ Partial Public Class DEOAddinModule
     ''' No mode is passed, so AttachPDFBackToEmail's own default applies; the Individual buttons
     ''' pass eDoNotAttachAsPDFToEmail explicitly instead.
     ''' </summary>
-    Private Sub AdxRibbonSplitButton1_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles cmdEmbedPDF.OnClick
+    Private Sub cmdEmbedPDF_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles cmdEmbedPDF.OnClick
         Call AttachPDFBackToEmail()
     End Sub
 
