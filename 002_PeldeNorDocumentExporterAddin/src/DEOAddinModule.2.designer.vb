@@ -1,4 +1,0 @@
-Partial Public Class DEOAddinModule
-    Inherits AddinExpress.MSO.ADXAddinModule
-
-End Class

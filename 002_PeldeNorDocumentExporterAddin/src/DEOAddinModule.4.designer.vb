@@ -1,6 +1,0 @@
-Imports AddinExpress.MSO
-
-Partial Public Class DEOAddinModule
-    Inherits AddinExpress.MSO.ADXAddinModule
-
-End Class
