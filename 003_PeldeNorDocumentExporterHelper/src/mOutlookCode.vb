@@ -1508,7 +1508,6 @@ GetOccurenceAppointmentOnlyExitRoutine:
         'which causes an error just by trying to load it. Use this to
         'prevent this check when working with an item instead of in the OOM context
         'The only mistake in this calls is working with an OOM mail item not the selected item
-        'On 20131003 fixed problem of item not working even if the answer is not to do the split! ticket 281878
         On Error Resume Next
 
         Dim objTempWindow As Object = Nothing

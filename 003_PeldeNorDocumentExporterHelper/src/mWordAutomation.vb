@@ -211,7 +211,6 @@ PROC_ERR:
     'Modification history:
 
     ' Date      Reason
-    '09. 27/08/2016  task#138, fix in "Atach source file"
     '**************************************************************/
     Function GetExtensionFromFormatIndex(intFormatIndex As Integer) As String
 
@@ -253,7 +252,6 @@ PROC_ERR:
     'Modification history:
 
     ' Date      Reason
-    '08. 19/08/2016  Task#138, Find attachment name
     '**************************************************************/
     Function GetFilePathWithoutExtension(strFilePath As String, intFormatIndex As Integer) As String
 10:
@@ -390,9 +388,6 @@ PROC_ERR:
     '
     'Modification history:
     ' Date      Reason
-    '02. 12/08/2016  Task#92, get inline image properly
-    '03. 22/08/2016  Task#141, fix in fail case
-    '10. 20/08/2016  Task#140, fix embed image crash
     '****************************************************************
     Function ReplaceinlineImageCIDToFilePath(ouiItem As Object, Optional strFilePath As String = "") As String
 
@@ -461,7 +456,6 @@ PROC_ERR:
     '
     'Modification history:
     ' Date      Reason
-    '02. 12/08/2016  Task#92, get inline image properly
     '****************************************************************
     Sub subDeleteTempFilesFolder(strHTMLRawPath As String)
 10:
@@ -659,7 +653,6 @@ PROC_ERR:
     '
     '   Date        Reason
 
-    '04. 30/08/2016  Task#41, Excludes attachments
 
     'List of changes
     'Gives you the path of the folder where attachments are to be processed
@@ -670,8 +663,6 @@ PROC_ERR:
     'returns:
     'returns the folderpatebnth location for the folder of attachments created inside the folder
     ' Date      Reason
-    '03. 22/08/2016  Task#141, fix in fail case
-    '12. 11/29/2017  #Scenario#112:Reply And Unlink Fails for Mail Enabled Folder
     '**************************************************************
 
 #End Region
@@ -992,9 +983,7 @@ PROC_ERR:
     '
     'Modification history:
     ' Date      Reason
-    '09. 27/08/2016  task#138, fix in "Atach source file"
     '
-    '12. 28/11/2017  #Scenario#110:Attachment extraction should be done for items where setting is configured
     '**************************************************************/
 #End Region
     ''' <summary>
@@ -1090,10 +1079,6 @@ PROC_ERR:
     '
     'Modification history:
     ' Date      Reason
-    '09. 27/08/2016  task#138, fix in "Atach source file"
-    '10. 14/09/2016  #Task#147 - Checked Deleting of the entire temp folder-after converting MSG, EML and ZIP files
-    '11. 11/28/2017  #Scenario#110:Attachment extraction should be done for items where setting is configured
-    'Braille Reader Mode issue
     '****************************************************************
 
 #End Region
@@ -1269,9 +1254,6 @@ PROC_ERR:
     'Modification history:
     ' Date      Reason
     '01. 04/01/2016  Initial Version
-    '09. 27/08/2016  task#138, fix in "Atach source file"
-    '11. 11/28/2017  #Scenario#110:Attachment extraction should be done for items where setting is configured
-    'Braille Reader Mode issue
     '****************************************************************
 
 #End Region
@@ -1428,10 +1410,6 @@ PROC_ERR:
     '
     'Modification history:
     ' Date      Reason
-    '09. 27/08/2016  task#138, fix in "Atach source file"
-    '12. 12/06/2017  #Scenario#5 : Adapt Attachment Acquisition from ZIP Files to fix "prog3==>filename.zip" Error Condition
-    '11. 11/28/2017  #Scenario#110:Attachment extraction should be done for items where setting is configured
-    'Braille Reader Mode issue
     '****************************************************************
 
 #End Region
@@ -1503,7 +1481,6 @@ PROC_ERR:
     'boolean
     'Modification history:
     ' Date Reason
-    '08.  14/08/2016  Task#138
     '***************************************************************
     Private Function GetAttachmentFileName(strFileName As String) As String
         ' Keeps the text after the last "\" or "/", e.g. "dir/sub\file.txt" gives "file.txt". A
@@ -1541,7 +1518,6 @@ PROC_ERR:
     'gives you boolean type output
     'Modification history:
     ' Date Reason
-    '08.  14/08/2016  Task#138
     '***************************************************************
     Public Function IsZipFile(strFile As String) As Boolean
 10:
@@ -1573,7 +1549,6 @@ PROC_ERR:
 
     'Modification history:
     ' Date Reason
-    '08.  14/08/2016  Task#138
     '***************************************************************
 
     Public Function IsEmlFile(strFile As String) As Boolean
@@ -1606,7 +1581,6 @@ PROC_ERR:
     '
     'Modification history:
     ' Date Reason
-    '08.  14/08/2016  Task#138
     '***************************************************************
     Function hasAttachments(ouiItem As Object) As Boolean
 
