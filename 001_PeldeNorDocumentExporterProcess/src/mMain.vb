@@ -375,7 +375,7 @@ ErrHandler:
 90:     End If
 
 100:    If blnExportAttachments Then
-110:        If strAttachmentsTempFolderPath <> "" And intFileFormat = 17 And objGlobalSettings.intExportAttachmentsToPDF <> 0 Then
+110:        If strAttachmentsTempFolderPath <> "" And intFileFormat = mWordAutomation.typExportToFile.wdFormatPDF And objGlobalSettings.intExportAttachmentsToPDF <> 0 Then
 120:            If My.Computer.FileSystem.DirectoryExists(strAttachmentsTempFolderPath) Then
                     Dim strPDFFilesExportFolder As String
                     Dim strPDFFilesExportFileNameNoExt As String

@@ -104,7 +104,7 @@ L0:
 30:			Dim strFilePath As String = mWordAutomation.ReplaceinlineImageCIDToFilePath(ouiItem, "")
 40:			Dim strAttachmentFolder As String = ""
 50:			If My.Computer.FileSystem.FileExists(strFilePath) Then
-60:				If intFormatIndex = 17 And mGlobal.objGlobalSettings.intExportAttachmentsToPDF <> 0 Then
+60:				If intFormatIndex = mWordAutomation.typExportToFile.wdFormatPDF And mGlobal.objGlobalSettings.intExportAttachmentsToPDF <> 0 Then
 					'Save attachments to temp folder if the PDF format is selected
 70:					Dim strGUID As String = mFileHandling.GenerateGUID()
 80:					Dim strAttachmentSavePath As String = mFileHandling.fncClearEndSlash(mFileHandling.fncGetTempPath())
