@@ -92,6 +92,14 @@ Public Class ExportTests
         Try
             ClickAndWait(objSession, "cmdExportRibbonPDF_Individual", Function() Directory.GetFiles(strOut, "Doc?.pdf").Length = 3, FillBatchForm(strOut, True))
             ClickAndWait(objSession, "cmdDOCX", Function() Directory.GetFiles(strOut, "Mail ? of Batch*.docx").Length = 3, FillBatchForm(strOut, False))
+            'subjects far beyond 255 characters: the names are cut until the paths fit
+            For i As Integer = 1 To 2
+                TestFiles.WriteMail(Path.Combine(objSession.strMailbox, "Inbox", "BatchLong"), "m" & i, i & String.Concat(Enumerable.Repeat(" quarterly planning minutes", 12)), "Body text " & i)
+            Next
+            objSession.OpenFolder("BatchLong")
+            objSession.SelectItems(1, 2)
+            ClickAndWait(objSession, "cmdDOCX", Function() Directory.GetFiles(strOut, "? quarterly*.docx").Length = 2, FillBatchForm(strOut, False))
+            Assert.All(Directory.GetFiles(strOut, "? quarterly*.docx"), Sub(strFile) Assert.True(strFile.Length <= 260, strFile))
         Finally
             objSettings.strBatchFolderPath = arrKept(0) : objSettings.intBatchNamingOption = arrKept(1) : objSettings.strGenericName = arrKept(2)
             objSettings.WriteSettings()
