@@ -34,7 +34,6 @@ Public Module mWordAutomation
     Const wdOrientPortrait = 0
     Const wdOrientLandscape = 1
     Public objWordApplication As Object
-    Private blnZipExtractFailed As Boolean
 
     Public Const PDF_XPS_ADDON_SETUP_URL As String = "http://www.microsoft.com/downloads/details.aspx?familyid=4D951911-3E7E-4AE6-B059-A2E79ED87041&displaylang=en"
 
@@ -1040,12 +1039,12 @@ PROC_ERR:
 180:
         ElseIf IsZipFile(strAttachmentName) = True And blnSettingZIP = False Then
 190:
-            ExtractZipFile(strAttachmentPath, strAttachmentFolderPath, blnEmbedMode)
+            Dim blnExtracted As Boolean = ExtractZipFile(strAttachmentPath, strAttachmentFolderPath, blnEmbedMode)
             On Error Resume Next
 200:
             ' Only a ZIP source is deleted once its contents are out. Extracted MSG and EML files
             ' stay in the folder beside their contents.
-            If Not blnZipExtractFailed Then My.Computer.FileSystem.DeleteFile(strAttachmentPath)
+            If blnExtracted Then My.Computer.FileSystem.DeleteFile(strAttachmentPath)
             Err.Clear()
 210:
         End If
@@ -1413,12 +1412,11 @@ PROC_ERR:
     '****************************************************************
 
 #End Region
-    Public Sub ExtractZipFile(strZipFile As String, strOutputFolder As String, blnEmbedMode As Boolean)
+    Public Function ExtractZipFile(strZipFile As String, strOutputFolder As String, blnEmbedMode As Boolean) As Boolean
 
 10:
-        ' Any error inside the archive ends extraction without raising it, and the failure is
-        ' noted so the archive is kept. Entries already
-        ' written stay in the folder.
+        ' Any error inside the archive ends extraction without raising it and returns False, so
+        ' the archive is kept. Entries already written stay in the folder.
         On Error GoTo PROC_ERR
         Dim strFileName As String = "" 'clear string
         Dim strOutPutFile As String = "" 'clear string
@@ -1460,15 +1458,13 @@ PROC_ERR:
         End Using
 
 180:
-        blnZipExtractFailed = False
-        Exit Sub
+        Return True
 PROC_ERR:
-        blnZipExtractFailed = True
         Err.Clear()
 190:
 200:
         Err.Clear()
-    End Sub
+    End Function
 
     'Name: IsMsgFile
     'Called From:
