@@ -125,6 +125,11 @@ Public Class ProcessTests
             ' The popup names the mail's PDF, the merged attachments' PDF or the mail's PDF holding them.
             RunProcess(Popup("mode" & intMode & "/" & If(intMode = 1, "Mail_AttachmentsMerged.pdf", "Mail.pdf")), strBody, Path.Combine(arrOut(intMode), "Mail"), 17, 0, intMode, WriteAttachments(strDir))
         Next
+        ' -1: the mode the settings hold, separate PDFs by default.
+        Dim strNotes As String = Directory.CreateDirectory(Path.Combine(strDir, "notes")).FullName
+        File.WriteAllText(Path.Combine(strNotes, "notes.txt"), "Notes text")
+        RunProcess(Popup("notes/Mail.pdf"), strBody, Path.Combine(strNotes, "Mail"), 17, 0, -1, strNotes)
+        Assert.True(File.Exists(Path.Combine(strNotes, "notes.pdf")))
         ' Separate: one PDF per attachment beside the mail's.
         Assert.Equal({"Mail", "data", "doc", "notes", "pic", "scan", "slides"}, Directory.GetFiles(arrOut(0), "*.pdf").Select(Function(s) Path.GetFileNameWithoutExtension(s)).OrderBy(Function(s) s, StringComparer.Ordinal))
         Dim arrSeparate As String() = Directory.GetFiles(arrOut(0)).Where(Function(s) Not s.EndsWith("Mail.pdf")).SelectMany(AddressOf PageTexts).ToArray()
@@ -178,14 +183,19 @@ Public Class ProcessTests
         Dim objSession As AddinSession = AddinSession.Current()
         Dim strDir As String = TestFiles.NewFolder()
         Dim strBody As String = WriteBody(strDir, "mail", "Mail body")
-        Dim arrItems As String() = Enumerable.Range(0, 5).Select(Function(i) TestFiles.WriteMail(Path.Combine(objSession.strMailbox, "Inbox", "ProcessSticky"), "s" & i, "Sticky " & i, "Body " & i)).ToArray()
+        Dim arrItems As String() = Enumerable.Range(0, 6).Select(Function(i) TestFiles.WriteMail(Path.Combine(objSession.strMailbox, "Inbox", "ProcessSticky"), "s" & i, "Sticky " & i, "Body " & i)).ToArray()
         Dim objFolder As Object = objSession.OpenFolder("ProcessSticky")
-        Dim arrIDs As String() = Enumerable.Range(1, 5).Select(Function(i) CStr(objFolder.Items(i).EntryID)).ToArray()
+        Dim arrIDs As String() = Enumerable.Range(1, 6).Select(Function(i) CStr(objFolder.Items(i).EntryID)).ToArray()
         Dim fncAttached As Func(Of Integer, String()) = Function(i) If(Directory.Exists(arrItems(i) & ".attachments"), Directory.GetFiles(arrItems(i) & ".attachments").Select(AddressOf Path.GetFileName).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray(), {})
         For intMode As Integer = 0 To 2
             Dim intItem As Integer = intMode
             RunProcess(Function() fncAttached(intItem).Length > 0, strBody, "StickyPDF", arrIDs(intMode), objFolder.StoreID, intMode, WriteAttachments(strDir))
         Next
+        ' -1: the mode the settings hold, separate PDFs by default.
+        Dim strNotes As String = Directory.CreateDirectory(Path.Combine(strDir, "notes")).FullName
+        File.WriteAllText(Path.Combine(strNotes, "notes.txt"), "Notes text")
+        RunProcess(Function() fncAttached(5).Length > 0, strBody, "StickyPDF", arrIDs(5), objFolder.StoreID, -1, strNotes)
+        Assert.Equal({"notes_Converted.pdf"}, fncAttached(5))
         RunProcess(Function() fncAttached(3).Length > 0 And fncAttached(4).Length > 0, WriteBatch(strDir, Nothing, {"17", strBody, arrIDs(3), objFolder.StoreID, WriteAttachments(strDir)}, {"17", strBody, arrIDs(4), objFolder.StoreID, WriteAttachments(strDir)}), "StickyPDF", 2)
         ' Separate: one PDF per converted attachment (doc.pdf is one already); merged: theirs and doc.pdf's two pages.
         Assert.Equal({"data_Converted.pdf", "notes_Converted.pdf", "pic_Converted.pdf", "scan_Converted.pdf", "slides_Converted.pdf"}, fncAttached(0))

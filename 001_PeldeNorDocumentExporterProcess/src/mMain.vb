@@ -179,6 +179,7 @@ Module mMain
 560:                strEmailStoreID = arrCmdArguments(3)
 
 570:                intChosenPDFStickyFile = arrCmdArguments(4)
+575:                If intChosenPDFStickyFile = -1 Then intChosenPDFStickyFile = objGlobalSettings.intPDFReAttachBack
 
 580:                On Error Resume Next
 
@@ -260,6 +261,7 @@ Module mMain
 1050:               iFileFormat = arrCmdArguments(2)
 1060:               blnForward = CInt(arrCmdArguments(3))
 1070:               intChosenPDFExportFile = arrCmdArguments(4)
+1075:               If intChosenPDFExportFile = -1 Then intChosenPDFExportFile = objGlobalSettings.intAttachmentsPDF
 
 1080:               On Error Resume Next
 1090:               strAttachmentsPDF = Replace(arrCmdArguments(5), "[WS]", " ")
