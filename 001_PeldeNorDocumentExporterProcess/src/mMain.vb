@@ -1437,7 +1437,7 @@ ErrHandler:
     ''' <summary>
     ''' Each &lt;ConvertFile&gt; is read by child position: 0 is the format code, 1 the mail file, 2
     ''' the entry ID, 3 the store ID, 4 the attachments folder. Every record gets its own GUID temp
-    ''' folder. After each record an ATTACH_FILES_TO_ORIGINAL_MAIL message with
+    ''' folder. In separate mode, after each record an ATTACH_FILES_TO_ORIGINAL_MAIL message with
     ''' "&lt;result&gt;|&lt;entry&gt;|&lt;store&gt;|" is sent. If a temp folder cannot be created,
     ''' the sub exits: later records are skipped and the XML file is kept.
     ''' </summary>
@@ -1530,14 +1530,17 @@ ErrHandler:
 650:                    Err.Clear()
 660:                End If
 
-                    'Create Xml inner string
-670:                strXMLIndexContent = strMergedPDF1 & "|" & strEmailEntryID & "|" & strEmailStoreID & "|"
+                    ' In the other modes ConvertAttachmentsToStickyPDF or the merger has sent it.
+665:                If intChosenPDFStickyFile = enPDFExportMode.LINK_BODY_SEPARATE_PDF Then
+                        'Create Xml inner string
+670:                    strXMLIndexContent = strMergedPDF1 & "|" & strEmailEntryID & "|" & strEmailStoreID & "|"
 
-680:                strXMLIndexFile = fncClearEndSlash(GetWindowsTempFolder()) & "\" & GenerateGUID() & ".xml"
-690:                My.Computer.FileSystem.WriteAllText(strXMLIndexFile, strXMLIndexContent, False)
+680:                    strXMLIndexFile = fncClearEndSlash(GetWindowsTempFolder()) & "\" & GenerateGUID() & ".xml"
+690:                    My.Computer.FileSystem.WriteAllText(strXMLIndexFile, strXMLIndexContent, False)
 
-700:                strParamters = "ATTACH_FILES_TO_ORIGINAL_MAIL" & "|" & strXMLIndexFile & "|"
-710:                subSendMessage(strParamters)
+700:                    strParamters = "ATTACH_FILES_TO_ORIGINAL_MAIL" & "|" & strXMLIndexFile & "|"
+710:                    subSendMessage(strParamters)
+715:                End If
 
 720:            Next
 
