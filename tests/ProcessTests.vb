@@ -58,7 +58,8 @@ Public Class ProcessTests
     ''' <summary>
     ''' A new attachments folder in strFolder (one per run: the Excel route deletes its source, as
     ''' the add-in's attachments are temporary copies) of one file per route: Word (.txt), Excel
-    ''' (.csv), PowerPoint (.pptx), image (.png), twelve-frame TIFF and a PDF of two blank pages.
+    ''' (.csv), PowerPoint (.pptx), image (.png), twelve-frame TIFF and a PDF of two blank pages,
+    ''' and a workbook whose packed data is lost, which Excel cannot open.
     ''' </summary>
     Private Shared Function WriteAttachments(ByVal strFolder As String) As String
         Dim strAttachments As String = Path.Combine(strFolder, Guid.NewGuid().ToString("N"))
@@ -69,6 +70,9 @@ Public Class ProcessTests
         File.WriteAllText(Path.Combine(strAttachments, "data.csv"), "a,b" & vbCrLf & "1,2")
         File.WriteAllText(Path.Combine(strPackage, "slide1.xml"), "<p:sld><a:p><a:t>Slide text</a:t></a:p></p:sld>")
         ZipFile.CreateFromDirectory(strAttachments & "pptx", Path.Combine(strAttachments, "slides.pptx"))
+        Dim bytLost As Byte() = File.ReadAllBytes(Path.Combine(strAttachments, "slides.pptx"))
+        Array.Clear(bytLost, 30 + BitConverter.ToUInt16(bytLost, 26), BitConverter.ToInt32(bytLost, 18))
+        File.WriteAllBytes(Path.Combine(strAttachments, "lost.xlsx"), bytLost)
         Using objImage As New Bitmap(60, 40)
             objImage.Save(Path.Combine(strAttachments, "pic.png"), Imaging.ImageFormat.Png)
         End Using

@@ -61,9 +61,9 @@ Public Module mExcelAutomation
     End Function
 
     ''' <summary>
-    ''' Returns strOutputFile plus ".pdf" as the PDF path. wdSaveFormat is used only by the SaveAs
-    ''' fallback. If Excel cannot be created, the source workbook is deleted and the function exits
-    ''' at once.
+    ''' Returns strOutputFile plus ".pdf" as the PDF path, or "" when Excel cannot open the
+    ''' workbook. wdSaveFormat is used only by the SaveAs fallback. If Excel cannot be created, the
+    ''' source workbook is deleted and the function exits at once.
     ''' </summary>
     Public Function fncConvertExcelDocumentsToPDF(ByVal strExcelDocPath As String, _
         ByVal strOutputFile As String, ByVal wdSaveFormat As Integer, _
@@ -129,7 +129,8 @@ lblRetry:
 400:                On Error Resume Next
 410:                objWordDoc.SaveAs(PDFFileName, wdSaveFormat)
                 End If
-430:            Err.Clear()
+            ' Only a written PDF clears the error; a missing one goes to the checks below.
+430:            If My.Computer.FileSystem.FileExists(PDFFileName) Then Err.Clear()
 440:            If My.Computer.FileSystem.FileExists(PDFFileName) = False Then
 450:                If Err.Number = 4198 And (strExtension = ".pdf" Or strExtension = ".xps") Then
 460:                    If intVersion = 12 Then
@@ -185,6 +186,9 @@ exitHere:
                 On Error Resume Next
 820:            objWordDoc.Close(0)
 
+            Else
+                ' Excel could not open the workbook: nothing was converted.
+825:            PDFFileName = ""
             End If
         Else
             ' When the input file does not exist, this skips temp-file cleanup and leaves the
