@@ -63,7 +63,7 @@ Public Module mExcelAutomation
     ''' <summary>
     ''' Returns strOutputFile plus ".pdf" as the PDF path, or "" when Excel cannot open the
     ''' workbook. wdSaveFormat is used only by the SaveAs fallback. If Excel cannot be created, the
-    ''' source workbook is deleted and the function exits at once.
+    ''' source workbook is deleted and "" is returned at once.
     ''' </summary>
     Public Function fncConvertExcelDocumentsToPDF(ByVal strExcelDocPath As String, _
         ByVal strOutputFile As String, ByVal wdSaveFormat As Integer, _
@@ -100,7 +100,7 @@ Public Module mExcelAutomation
         End If
 160:    If Err.Number = 429 Or objExcelApp Is Nothing Then
 170:        My.Computer.FileSystem.DeleteFile(strExcelDocPath)
-180:        fncConvertExcelDocumentsToPDF = False
+180:        fncConvertExcelDocumentsToPDF = ""
 190:        Err.Clear()
 200:        Exit Function
         End If
